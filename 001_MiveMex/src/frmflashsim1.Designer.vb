@@ -1,0 +1,86 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmflashsim1
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmflashsim1))
+        Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel()
+        Me.butclose = New System.Windows.Forms.Button()
+        Me.NetworkplusSimulator1 = New Networkplussim.NetworkplusSimulator()
+        Me.TableLayoutPanel1.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'TableLayoutPanel1
+        '
+        Me.TableLayoutPanel1.ColumnCount = 1
+        Me.TableLayoutPanel1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel1.Controls.Add(Me.butclose, 0, 1)
+        Me.TableLayoutPanel1.Controls.Add(Me.NetworkplusSimulator1, 0, 0)
+        Me.TableLayoutPanel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel1.Location = New System.Drawing.Point(0, 0)
+        Me.TableLayoutPanel1.Name = "TableLayoutPanel1"
+        Me.TableLayoutPanel1.RowCount = 2
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TableLayoutPanel1.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Absolute, 35.0!))
+        Me.TableLayoutPanel1.Size = New System.Drawing.Size(660, 491)
+        Me.TableLayoutPanel1.TabIndex = 0
+        '
+        'butclose
+        '
+        Me.butclose.Anchor = System.Windows.Forms.AnchorStyles.Right
+        Me.butclose.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.butclose.Location = New System.Drawing.Point(556, 459)
+        Me.butclose.Name = "butclose"
+        Me.butclose.Size = New System.Drawing.Size(101, 29)
+        Me.butclose.TabIndex = 2
+        Me.butclose.Text = "Close"
+        Me.butclose.UseVisualStyleBackColor = True
+        '
+        'NetworkplusSimulator1
+        '
+        Me.NetworkplusSimulator1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.NetworkplusSimulator1.applicationpath = Nothing
+        Me.NetworkplusSimulator1.Location = New System.Drawing.Point(3, 3)
+        Me.NetworkplusSimulator1.Name = "NetworkplusSimulator1"
+        Me.NetworkplusSimulator1.Size = New System.Drawing.Size(654, 450)
+        Me.NetworkplusSimulator1.TabIndex = 3
+        '
+        'frmflashsim1
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.BackColor = System.Drawing.Color.Snow
+        Me.ClientSize = New System.Drawing.Size(660, 491)
+        Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
+        Me.MinimumSize = New System.Drawing.Size(676, 529)
+        Me.Name = "frmflashsim1"
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Simulator"
+        Me.TableLayoutPanel1.ResumeLayout(False)
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents butclose As System.Windows.Forms.Button
+    Friend WithEvents NetworkplusSimulator1 As Networkplussim.NetworkplusSimulator
+End Class
