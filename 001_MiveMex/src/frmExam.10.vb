@@ -227,11 +227,11 @@ Partial Public Class frmexam
         ElseIf mblnRevClk Then
             frmreview.lbltime.Text = lbltime.Text
         ElseIf mblnFlashClk Then
-            frmflashcard.lbltime.Text = lbltime.Text
+            frmhtmlflashcard.lbltime.Text = lbltime.Text
         ElseIf mblnnotesclk Then
             frmnotes.lbltime.Text = lbltime.Text
         ElseIf mblnsimclk Then
-            frmsimlet.lbltime.Text = lbltime.Text
+            frmsimlet1.lbltime.Text = lbltime.Text
         End If
     End Sub
     ''' <summary>
@@ -249,7 +249,7 @@ Partial Public Class frmexam
             Me.Dispose()
         ElseIf mblnFlashClk Then
             mblnFlashClk = False
-            frmflashcard.butclose_Click(Nothing, New System.EventArgs())
+            frmhtmlflashcard.butclose_Click(Nothing, New System.EventArgs())
             Dim fumgrade As New frmgrade
             fumgrade.WindowState = mywindowstate
             fumgrade.Show()
@@ -275,7 +275,7 @@ Partial Public Class frmexam
             If strQuestType = "SIM" Then
                 frmsimulator.butcancel_Click(Nothing, New System.EventArgs())
             ElseIf strQuestType = "SML" Then
-                frmsimlet.butclose_Click(Nothing, New System.EventArgs())
+                frmsimlet1.butclose_Click(Nothing, New System.EventArgs())
             End If
             Dim fumgrade As New frmgrade
             fumgrade.WindowState = mywindowstate

@@ -56,7 +56,7 @@ Partial Public Class frmexam
         ' stored answers below are still reset.
         If subqtype = "S" Then
             For intcnt = 0 To UBound(rdotestsim)
-                If Me.rdotestsim(intcnt).Checked = True Then
+                If rdotestsim(intcnt).Checked = True Then
                     rdotestsim(intcnt).Checked = False
                     If panelansoption.BackColor = Color.Black Then
                         rdotestsim(intcnt).BackColor = Color.Black
@@ -68,7 +68,7 @@ Partial Public Class frmexam
             Next
         ElseIf subqtype = "M" Then
             For intcnt = 0 To UBound(chktestsim)
-                If Me.chktestsim(intcnt).CheckState = CheckState.Checked Then
+                If chktestsim(intcnt).CheckState = CheckState.Checked Then
                     chktestsim(intcnt).CheckState = CheckState.Unchecked
                     If panelansoption.BackColor = Color.Black Then
                         chktestsim(intcnt).BackColor = Color.Black
@@ -531,7 +531,7 @@ Partial Public Class frmexam
     Private Sub butflashcard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butflashcard.Click
         ' mblnFlashClk is set here and never cleared in this handler.
         mblnFlashClk = True
-        Dim frm As New frmhtmlflashcard
+        Dim frm As frmhtmlflashcard = frmhtmlflashcard
         frm.ShowDialog()
         frm.Text = "Flash Card"
     End Sub

@@ -265,7 +265,7 @@ a:      If butnext.Enabled = False Then
         Select Case strQuestType
             Case "SIM"
                 Me.Cursor = Cursors.WaitCursor
-                frmsim = New frmsimulator
+                frmsim = frmsimulator
 
                 frmsim.WindowState = mywindowstate
                 frmsim.ShowDialog()
@@ -273,7 +273,7 @@ a:      If butnext.Enabled = False Then
 
             Case "SML"
                 Me.Cursor = Cursors.WaitCursor
-                frmsml = New frmsimlet1
+                frmsml = frmsimlet1
 
                 frmsml.WindowState = mywindowstate
                 frmsml.ShowDialog()

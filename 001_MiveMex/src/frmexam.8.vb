@@ -393,12 +393,17 @@ Partial Public Class frmexam
 		End If
 	End Sub
 	'-----------
-	Private Sub lbldragtype2ans_dragleave(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
+	Private Sub lbldragtype2ans_dragleave(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		Dim lblans As Label
 		lblans = DirectCast(sender, Label)
-		If e.Effect = DragDropEffects.None Then
+		If lblans.Tag = 0 Then
 			lblans.BackColor = Color.LightGray
 		End If
+	End Sub
+	Private Sub lbldragtype3ans_dragleave(ByVal sender As System.Object, ByVal e As System.EventArgs)
+		Dim lblans As Label
+		lblans = DirectCast(sender, Label)
+		lblans.BackColor = Color.LightGray
 	End Sub
 	'-----------
 

@@ -26,6 +26,7 @@ Partial Class frmhtmlflashcard
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmhtmlflashcard))
         Me.TableLayoutPanel1 = New System.Windows.Forms.TableLayoutPanel
         Me.butclose = New System.Windows.Forms.Button
+        Me.lbltime = New System.Windows.Forms.Label
         Me.WebBrowser1 = New System.Windows.Forms.WebBrowser
         Me.popupmenu = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.mnuhighlightext = New System.Windows.Forms.ToolStripMenuItem
@@ -60,6 +61,13 @@ Partial Class frmhtmlflashcard
         Me.butclose.TabIndex = 4
         Me.butclose.Text = "&Close"
         Me.butclose.UseVisualStyleBackColor = False
+        '
+        'lbltime
+        '
+        Me.lbltime.Dock = System.Windows.Forms.DockStyle.Top
+        Me.lbltime.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.lbltime.Name = "lbltime"
+        Me.lbltime.Text = "Time"
         '
         'WebBrowser1
         '
@@ -98,6 +106,7 @@ Partial Class frmhtmlflashcard
         Me.BackColor = System.Drawing.Color.Snow
         Me.ClientSize = New System.Drawing.Size(696, 492)
         Me.Controls.Add(Me.TableLayoutPanel1)
+        Me.Controls.Add(Me.lbltime)
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
         Me.MinimumSize = New System.Drawing.Size(712, 530)
         Me.Name = "frmhtmlflashcard"
@@ -110,6 +119,7 @@ Partial Class frmhtmlflashcard
     End Sub
     Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
     Friend WithEvents butclose As System.Windows.Forms.Button
+    Friend WithEvents lbltime As System.Windows.Forms.Label
     Friend WithEvents popupmenu As System.Windows.Forms.ContextMenuStrip
     Friend WithEvents mnuhighlightext As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuremovehighlights As System.Windows.Forms.ToolStripMenuItem

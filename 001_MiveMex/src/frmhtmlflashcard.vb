@@ -8,7 +8,7 @@ Imports System.Data.OleDb
 Public Class frmhtmlflashcard
     Dim strhtmlexpln As String
 
-    Private Sub butclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butclose.Click
+    Public Sub butclose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butclose.Click
         Me.Close()
     End Sub
 

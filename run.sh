@@ -1,0 +1,59 @@
+#!/usr/bin/env bash
+# Builds, tests and starts the exam program (001_MiveMex) and the Registration program (003_Registration)
+# under Mono on Linux.
+#   bash run.sh build          build both programs and the stand-ins, install the sample data
+#   bash run.sh test           build, then run the tests (needs a display: DISPLAY or Xvfb)
+#   bash run.sh exam           build, then start the exam program
+#   bash run.sh registration   build, then start the Registration program
+# The programs run with MONO_IOMAP=all (backslash paths), stubs/bin on PATH (notepad, explorer.exe),
+# the stand-in web server as http_proxy, and xchm as Mono's help viewer.
+set -euo pipefail
+here=$(cd "$(dirname "$0")" && pwd)
+cd "$here"
+exam_out=$here/001_MiveMex/src/bin/Debug/net48
+reg_out=$here/003_Registration/src/bin/Debug/net48
+export MONO_IOMAP=all MONO_HELP_VIEWER=xchm PATH="$here/stubs/bin:$PATH"
+export http_proxy=http://127.0.0.1:8089
+
+build() {
+    dotnet build -nologo -v q 001_MiveMex/src/MiveMex.vbproj
+    dotnet build -nologo -v q 003_Registration/src/Registration.vbproj
+    dotnet build -nologo -v q stubs/webserver/webserver.vbproj
+    # Install layout: the Registration program starts the exam program from ExamSim/ under its own
+    # folder, as CCNAExamSim-Demo.exe (demo) and CCNA-ExamSimulator.exe (full version).
+    mkdir -p "$reg_out/ExamSim"
+    cp -r "$exam_out/." "$reg_out/ExamSim/"
+    for n in CCNAExamSim-Demo CCNA-ExamSimulator; do
+        cp "$exam_out/MiveMex.exe" "$reg_out/ExamSim/$n.exe"
+        cp "$exam_out/MiveMex.exe.config" "$reg_out/ExamSim/$n.exe.config"
+    done
+    bash install-data.sh "$exam_out" "$reg_out/ExamSim"
+}
+
+webserver() {
+    if ! (exec 3<>/dev/tcp/127.0.0.1/8089) 2>/dev/null; then
+        mono stubs/webserver/bin/Debug/net48/webserver.exe 8089 stubs/webserver/posts > stubs/webserver/webserver.log 2>&1 &
+        echo $! > stubs/webserver/webserver.pid
+        sleep 1
+    fi
+}
+
+case "${1:-build}" in
+    build) build ;;
+    test)
+        build
+        webserver
+        log=$(mktemp)
+        status=0
+        for t in MiveMex Registration; do
+            dotnet test -nologo "tests/$t.Tests/$t.Tests.vbproj" 2>&1 | tee -a "$log" || status=1
+        done
+        sed -n 's/.*Failed: *\([0-9]*\), Passed: *\([0-9]*\).*/\1 \2/p' "$log" |
+            awk '{f+=$1; p+=$2} END {printf "tests: %d passed, %d failed\n", p, f}'
+        rm -f "$log"
+        exit $status
+        ;;
+    exam) build; webserver; cd "$exam_out"; exec mono MiveMex.exe ;;
+    registration) build; webserver; cd "$reg_out"; exec mono Registration.exe ;;
+    *) echo "usage: bash run.sh build|test|exam|registration" >&2; exit 2 ;;
+esac
