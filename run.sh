@@ -13,7 +13,8 @@ cd "$here"
 exam_out=$here/001_MiveMex/src/bin/Debug/net48
 reg_out=$here/003_Registration/src/bin/Debug/net48
 export MONO_IOMAP=all MONO_HELP_VIEWER=xchm PATH="$here/stubs/bin:$PATH"
-export http_proxy=http://127.0.0.1:8089
+port=${WEB_PORT:-8089}
+export http_proxy=http://127.0.0.1:$port
 
 build() {
     dotnet build -nologo -v q 001_MiveMex/src/MiveMex.vbproj
@@ -31,8 +32,8 @@ build() {
 }
 
 webserver() {
-    if ! (exec 3<>/dev/tcp/127.0.0.1/8089) 2>/dev/null; then
-        mono stubs/webserver/bin/Debug/net48/webserver.exe 8089 stubs/webserver/posts > stubs/webserver/webserver.log 2>&1 &
+    if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
+        mono stubs/webserver/bin/Debug/net48/webserver.exe $port stubs/webserver/posts > stubs/webserver/webserver.log 2>&1 &
         echo $! > stubs/webserver/webserver.pid
         sleep 1
     fi
