@@ -22,10 +22,6 @@
 #    The .mdb files are SQLite databases built with sqlite3 from the SQL in 001_MiveMex/data and
 #    003_Registration/data (the OleDb stand-in opens them as SQLite).
 #  * Everything made is writable for every user (the programs write to the databases, results and logs).
-#  * The code joins "\" to DirectoryPath. MONO_IOMAP=all maps that for managed file calls, but images
-#    go through GDI+ (Image.FromFile, PictureBox.Load), which opens the path as it is. So each image
-#    is also copied next to the program folder under the literal name "<folder name>\<image>", which
-#    is the file such a path names on Linux.
 # Needs: bash, sqlite3 (apt-get install sqlite3).
 set -euo pipefail
 
@@ -39,7 +35,7 @@ progdirs=()
 for a in "$@"; do
     case "$a" in
         --with-advopt) with_advopt=1 ;;
-        -h|--help) sed -n '2,29p' "$0" | sed 's/^# \{0,1\}//'; exit 0 ;;
+        -h|--help) sed -n '2,25p' "$0" | sed 's/^# \{0,1\}//'; exit 0 ;;
         -*) echo "install-data.sh: unknown option $a" >&2; exit 2 ;;
         *) progdirs+=("$a") ;;
     esac
@@ -47,10 +43,9 @@ done
 
 command -v sqlite3 >/dev/null || { echo "install-data.sh: sqlite3 is missing (apt-get install sqlite3)" >&2; exit 1; }
 
-# Question files, read from the program folder; the images among them also get the "\" copy.
+# Question files, read from the program folder.
 question_files=(exhibit1.png exhibit9.jpg testlet3.png dt1topology6.png
                 sim5.con sim5exhibit.png wap12.swf wap12.png)
-gdi_images=(exhibit1.png exhibit9.jpg testlet3.png dt1topology6.png)
 
 app_path="$common/QuadeRen.com/ITESetup/200-125(CCNA)/ExamSim"
 log_dir="$common/MiveMexs.com/ITESetup"
@@ -100,12 +95,6 @@ for p in "${progdirs[@]}"; do
     for f in "${question_files[@]}"; do
         cp "$exam_data/$f" "$p/$f"
         chmod a+rw "$p/$f"
-    done
-    parent="$(dirname "$p")"
-    base="$(basename "$p")"
-    for f in "${gdi_images[@]}"; do
-        cp "$exam_data/$f" "$parent/$base\\$f"
-        chmod a+rw "$parent/$base\\$f"
     done
     # The explanation window writes testexpln.html / tempexpln.html into the program folder.
     chmod a+rwx "$p"

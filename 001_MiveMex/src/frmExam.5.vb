@@ -103,7 +103,7 @@ Partial Public Class frmexam
         ' "NA" is treated the same as an empty note.
         If (strnotes <> "NA") And (strnotes <> "") Then
             butnotes.Enabled = True
-            butnotes.Image = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\correct.gif")
+            butnotes.Image = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/correct.gif")
             butnotes.ImageAlign = ContentAlignment.MiddleRight
         Else
             butnotes.Enabled = False
@@ -145,7 +145,7 @@ Partial Public Class frmexam
             intscquesid = CInt(readertestlet(0))
             strtestletques = CStr(readertestlet(1))
             nooftestqus = CInt(readertestlet(2))
-            imgtestletques = (System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\" & readertestlet(3)))
+            imgtestletques = (System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/" & readertestlet(3)))
 
 
         End If

@@ -350,7 +350,7 @@ a:      If butnext.Enabled = False Then
                     Dim appPath As String
                     pictestletques.Visible = True
                     ' Image exhibits are resolved relative to the program folder.
-                    appPath = My.Application.Info.DirectoryPath & "\" & strexhibitpath
+                    appPath = My.Application.Info.DirectoryPath & "/" & strexhibitpath
                     pictestletques.Load(appPath)
                     pictestletques.SizeMode = PictureBoxSizeMode.AutoSize
                     setlocationforexhibit()

@@ -345,14 +345,14 @@ Partial Public Class frmexam
         ' example when the program runs from another folder than the one stored, the click does
         ' nothing. mnutogglescreen_Click and pictogglecolor_Click carry the same logic and must be
         ' kept in step.
-        If pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\" & "togglewhite.jpg" Then
-            pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\" & "toggleblack.jpg"
-            pictogglecolor.Load(My.Application.Info.DirectoryPath & "\" & "toggleblack.jpg")
+        If pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/" & "togglewhite.jpg" Then
+            pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/" & "toggleblack.jpg"
+            pictogglecolor.Load(My.Application.Info.DirectoryPath & "/" & "toggleblack.jpg")
             changefrom_blacktowhite()
             ToolTip1.SetToolTip(pictogglecolor, "Toggle Font Color")
-        ElseIf pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\" & "toggleblack.jpg" Then
-            pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\" & "togglewhite.jpg"
-            pictogglecolor.Load(My.Application.Info.DirectoryPath & "\" & "togglewhite.jpg")
+        ElseIf pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/" & "toggleblack.jpg" Then
+            pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/" & "togglewhite.jpg"
+            pictogglecolor.Load(My.Application.Info.DirectoryPath & "/" & "togglewhite.jpg")
             ToolTip1.SetToolTip(pictogglecolor, "Toggle Font Color")
             changefrom_whitetoblack()
         End If
@@ -384,8 +384,8 @@ Partial Public Class frmexam
     End Sub
 
     Private Sub mnufullscreen_Click(sender As System.Object, e As System.EventArgs) Handles mnufullscreen.Click
-        picfullscreen.Tag = My.Application.Info.DirectoryPath & "\" & "normalscreen.jpg"
-        picfullscreen.Load(My.Application.Info.DirectoryPath & "\" & "normalscreen.jpg")
+        picfullscreen.Tag = My.Application.Info.DirectoryPath & "/" & "normalscreen.jpg"
+        picfullscreen.Load(My.Application.Info.DirectoryPath & "/" & "normalscreen.jpg")
         ' The title must be saved before proctosetscreenforfullmode blanks Me.Text;
         ' proctosetdefvalues puts this value back. This handler expects normal view: called in
         ' full screen, it would save the blank title.
@@ -396,14 +396,14 @@ Partial Public Class frmexam
 
     End Sub
     Private Sub pictogglecolor_Click(sender As System.Object, e As System.EventArgs) Handles pictogglecolor.Click
-        If pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\" & "togglewhite.jpg" Then
-            pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\" & "toggleblack.jpg"
-            pictogglecolor.Load(My.Application.Info.DirectoryPath & "\" & "toggleblack.jpg")
+        If pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/" & "togglewhite.jpg" Then
+            pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/" & "toggleblack.jpg"
+            pictogglecolor.Load(My.Application.Info.DirectoryPath & "/" & "toggleblack.jpg")
             changefrom_blacktowhite()
             ToolTip1.SetToolTip(pictogglecolor, "Toggle Font Color")
-        ElseIf pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\" & "toggleblack.jpg" Then
-            pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\" & "togglewhite.jpg"
-            pictogglecolor.Load(My.Application.Info.DirectoryPath & "\" & "togglewhite.jpg")
+        ElseIf pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/" & "toggleblack.jpg" Then
+            pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/" & "togglewhite.jpg"
+            pictogglecolor.Load(My.Application.Info.DirectoryPath & "/" & "togglewhite.jpg")
             ToolTip1.SetToolTip(pictogglecolor, "Toggle Font Color")
             changefrom_whitetoblack()
         End If
@@ -413,15 +413,15 @@ Partial Public Class frmexam
         ' The shown image names the mode a click switches to: normalscreen.jpg is shown while in
         ' full screen. gstrscreenmode is updated after the layout change so that it records the
         ' mode now shown.
-        If picfullscreen.Tag = My.Application.Info.DirectoryPath & "\" & "normalscreen.jpg" Then
-            picfullscreen.Tag = My.Application.Info.DirectoryPath & "\" & "fullscreen.jpg"
-            picfullscreen.Load(My.Application.Info.DirectoryPath & "\" & "fullscreen.jpg")
+        If picfullscreen.Tag = My.Application.Info.DirectoryPath & "/" & "normalscreen.jpg" Then
+            picfullscreen.Tag = My.Application.Info.DirectoryPath & "/" & "fullscreen.jpg"
+            picfullscreen.Load(My.Application.Info.DirectoryPath & "/" & "fullscreen.jpg")
             Call proctosetdefvalues()
             gstrscreenmode = "normalscreen"
             ToolTip1.SetToolTip(picfullscreen, "Full Screen Mode")
-        ElseIf picfullscreen.Tag = My.Application.Info.DirectoryPath & "\" & "fullscreen.jpg" Then
-            picfullscreen.Tag = My.Application.Info.DirectoryPath & "\" & "normalscreen.jpg"
-            picfullscreen.Load(My.Application.Info.DirectoryPath & "\" & "normalscreen.jpg")
+        ElseIf picfullscreen.Tag = My.Application.Info.DirectoryPath & "/" & "fullscreen.jpg" Then
+            picfullscreen.Tag = My.Application.Info.DirectoryPath & "/" & "normalscreen.jpg"
+            picfullscreen.Load(My.Application.Info.DirectoryPath & "/" & "normalscreen.jpg")
             simsubqtyp = Me.Text
             Call proctosetscreenforfullmode()
             gstrscreenmode = "fullscreen"

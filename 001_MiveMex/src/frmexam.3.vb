@@ -580,11 +580,11 @@ Partial Public Class frmexam
             ' Escape acts only in full-screen mode, detected by the image path held in Tag. The
             ' path must be built with the same DirectoryPath concatenation or the string
             ' comparison fails.
-            If picfullscreen.Tag = My.Application.Info.DirectoryPath & "\normalscreen.jpg" Then
+            If picfullscreen.Tag = My.Application.Info.DirectoryPath & "/normalscreen.jpg" Then
                 ' Tag and the shown image change together, so a second Escape no longer matches
                 ' and does nothing.
-                picfullscreen.Tag = My.Application.Info.DirectoryPath & "\fullscreen.jpg"
-                picfullscreen.Load(My.Application.Info.DirectoryPath & "\fullscreen.jpg")
+                picfullscreen.Tag = My.Application.Info.DirectoryPath & "/fullscreen.jpg"
+                picfullscreen.Load(My.Application.Info.DirectoryPath & "/fullscreen.jpg")
                 proctosetdefvalues()
                 gstrscreenmode = "normalscreen"
                 ToolTip1.SetToolTip(picfullscreen, "Full Screen Mode")

@@ -13,20 +13,20 @@ Partial Public Class frmexam
     Private Sub disp_screencoloranddisplaymode()
         If gstrfontcolor = "black" Then
 
-            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\togglewhite.jpg"
-            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "\togglewhite.jpg")
+            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/togglewhite.jpg"
+            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "/togglewhite.jpg")
             Me.ToolTip1.SetToolTip(Me.pictogglecolor, "Toggle Font Color")
             changefrom_whitetoblack()
 
         ElseIf gstrfontcolor = "snow" Then
-            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\toggleblack.jpg"
-            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "\toggleblack.jpg")
+            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/toggleblack.jpg"
+            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "/toggleblack.jpg")
             Me.ToolTip1.SetToolTip(Me.pictogglecolor, "Toggle Font Color")
             changefrom_blacktowhite()
 
         ElseIf gstrfontcolor = "" Then
-            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\toggleblack.jpg"
-            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "\toggleblack.jpg")
+            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/toggleblack.jpg"
+            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "/toggleblack.jpg")
             Me.ToolTip1.SetToolTip(Me.pictogglecolor, "Toggle Font Color")
             changefrom_blacktowhite()
 
@@ -34,23 +34,23 @@ Partial Public Class frmexam
         '-- checking the value of gstrscreenmode for the user for screenmode.....normalscreen/fullscreen 
         If gstrscreenmode = "fullscreen" Then
 
-            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "\normalscreen.jpg"
-            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "\normalscreen.jpg")
+            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "/normalscreen.jpg"
+            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "/normalscreen.jpg")
             ToolTip1.SetToolTip(Me.picfullscreen, "Normal Screen Mode")
             simsubqtyp = Me.Text
             proctosetscreenforfullmode()
 
         ElseIf gstrscreenmode = "normalscreen" Then
 
-            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "\fullscreen.jpg"
-            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "\fullscreen.jpg")
+            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "/fullscreen.jpg"
+            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "/fullscreen.jpg")
 
             ToolTip1.SetToolTip(Me.picfullscreen, "Full Screen Mode")
             proctosetdefvalues()
 
         ElseIf gstrscreenmode = "" Then
-            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "\fullscreen.jpg"
-            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "\fullscreen.jpg")
+            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "/fullscreen.jpg"
+            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "/fullscreen.jpg")
             ToolTip1.SetToolTip(Me.picfullscreen, "Full Screen Mode")
             proctosetdefvalues()
         End If
@@ -63,42 +63,42 @@ Partial Public Class frmexam
     Private Sub proctoset_screencoloranddisplaymode()
 
         If gstrfontcolor = "snow" Then
-            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\toggleblack.jpg"
-            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "\toggleblack.jpg")
+            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/toggleblack.jpg"
+            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "/toggleblack.jpg")
             Me.ToolTip1.SetToolTip(Me.pictogglecolor, "Toggle Font Color")
             changefrom_blacktowhite()
 
         ElseIf gstrfontcolor = "black" Then
-            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\togglewhite.jpg"
-            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "\togglewhite.jpg")
+            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/togglewhite.jpg"
+            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "/togglewhite.jpg")
             Me.ToolTip1.SetToolTip(Me.pictogglecolor, "Toggle Font Color")
             changefrom_whitetoblack()
 
         ElseIf gstrfontcolor = "" Then
-            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "\toggleblack.jpg"
-            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "\toggleblack.jpg")
+            Me.pictogglecolor.Tag = My.Application.Info.DirectoryPath & "/toggleblack.jpg"
+            Me.pictogglecolor.Load(My.Application.Info.DirectoryPath & "/toggleblack.jpg")
             Me.ToolTip1.SetToolTip(Me.pictogglecolor, "Toggle Font Color")
             changefrom_blacktowhite()
         End If
         '-- checking the value of gstrscreenmode for the user for screenmode.....normalscreen/fullscreen 
         If gstrscreenmode = "fullscreen" Then
 
-            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "\normalscreen.jpg"
-            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "\normalscreen.jpg")
+            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "/normalscreen.jpg"
+            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "/normalscreen.jpg")
             ToolTip1.SetToolTip(Me.picfullscreen, "Normal Screen Mode")
             simsubqtyp = Me.Text
             proctosetscreenforfullmode()
 
         ElseIf gstrscreenmode = "normalscreen" Then
 
-            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "\fullscreen.jpg"
-            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "\fullscreen.jpg")
+            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "/fullscreen.jpg"
+            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "/fullscreen.jpg")
             ToolTip1.SetToolTip(Me.picfullscreen, "Full Screen Mode")
             proctosetdefvalues()
 
         ElseIf gstrscreenmode = "" Then
-            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "\fullscreen.jpg"
-            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "\fullscreen.jpg")
+            Me.picfullscreen.Tag = My.Application.Info.DirectoryPath & "/fullscreen.jpg"
+            Me.picfullscreen.Load(My.Application.Info.DirectoryPath & "/fullscreen.jpg")
             ToolTip1.SetToolTip(Me.picfullscreen, "Full Screen Mode")
             proctosetdefvalues()
         End If

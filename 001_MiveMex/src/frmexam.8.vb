@@ -117,7 +117,7 @@ Partial Public Class frmexam
 			' "NA" in notesfor_ques means the user has no notes. When there is no row at all, the
 			' notes image is left as it is.
 			If drusernotes(0) <> "NA" Then
-				butnotes.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\correct.gif")
+				butnotes.Image = Image.FromFile(My.Application.Info.DirectoryPath & "/correct.gif")
 				butnotes.ImageAlign = ContentAlignment.MiddleRight
 			Else
 				butnotes.Image = Nothing
