@@ -649,7 +649,8 @@ Public Class frmreview
         frmexam.procfor_datagrdreviewclk(shcrntinde)
         frmexam.Show()
         ' The review form is disposed after the exam form is shown, so a later review opens a new
-        ' instance.
+        ' instance. Close first ends the dialog: Dispose alone leaves the exam window disabled on Mono.
+        Me.Close()
         Me.Dispose()
     End Sub
     Private Sub butendexam_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
