@@ -389,7 +389,7 @@ Partial Public Class frmexam
             End If
 
             If gblnResOpen = True Then
-                Me.Dispose(False)
+                Me.Dispose()
             End If
 
             If gblnrevbutclk = False And gblnResOpen = False Then
@@ -410,7 +410,7 @@ Partial Public Class frmexam
             frmobj2.WindowState = mywindowstate
             frmobj2.Show()
 
-            Me.Dispose(False)
+            Me.Dispose()
             e.Cancel = CancelVariable
         End If
 
