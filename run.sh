@@ -28,7 +28,8 @@ build() {
         cp "$exam_out/MiveMex.exe" "$reg_out/ExamSim/$n.exe"
         cp "$exam_out/MiveMex.exe.config" "$reg_out/ExamSim/$n.exe.config"
     done
-    bash install-data.sh "$exam_out" "$reg_out/ExamSim"
+    # The exam program's forms also run in the tests, from the test project's output folder.
+    bash install-data.sh "$exam_out" "$reg_out/ExamSim" tests/MiveMex.Tests/bin/Debug/net48
 }
 
 webserver() {
