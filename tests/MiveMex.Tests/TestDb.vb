@@ -1,10 +1,9 @@
-Imports Mono.Data.Sqlite
-
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Reads and writes the installed sample database directly (install-data.sh puts it in place), and
-''' opens the program's shared connection the way frmmain does.
+''' Reads and writes the installed sample database (install-data.sh puts it in place) through the
+''' program's own shared connection, opened the way frmmain does, so that the readers the program
+''' leaves open on that connection do not lock these statements out.
 ''' </summary>
 Public Module TestDb
     Public Function DbFile() As String
@@ -17,42 +16,34 @@ Public Module TestDb
         End If
     End Sub
 
+    ' A command of the program's OleDb stand-in type, on the program's connection.
+    Private Function Command(ByVal sql As String, ByVal args() As Object) As Object
+        OpenProgramDb()
+        Dim t = GetType(MiveMex.modcon).Assembly.GetType("System.Data.OleDb.OleDbCommand")
+        Dim cmd As Object = Activator.CreateInstance(t, sql, MiveMex.modcon.con)
+        For Each a In args
+            cmd.Parameters.AddWithValue("?", a)
+        Next
+        Return cmd
+    End Function
+
     Public Function Scalar(ByVal sql As String, ParamArray args() As Object) As Object
-        Using c As New SqliteConnection("Data Source=" & DbFile())
-            c.Open()
-            Using cmd As New SqliteCommand(sql, c)
-                For Each a In args
-                    cmd.Parameters.Add(New SqliteParameter() With {.Value = a})
-                Next
-                Return cmd.ExecuteScalar()
-            End Using
-        End Using
+        Dim r As Object = Command(sql, args).ExecuteReader()
+        Scalar = If(r.Read(), r(0), Nothing)
+        r.Close()
     End Function
 
     Public Function Exec(ByVal sql As String, ParamArray args() As Object) As Integer
-        Using c As New SqliteConnection("Data Source=" & DbFile())
-            c.Open()
-            Using cmd As New SqliteCommand(sql, c)
-                For Each a In args
-                    cmd.Parameters.Add(New SqliteParameter() With {.Value = a})
-                Next
-                Return cmd.ExecuteNonQuery()
-            End Using
-        End Using
+        Return Command(sql, args).ExecuteNonQuery()
     End Function
 
     Public Function Column(ByVal sql As String) As List(Of Long)
         Dim values As New List(Of Long)
-        Using c As New SqliteConnection("Data Source=" & DbFile())
-            c.Open()
-            Using cmd As New SqliteCommand(sql, c)
-                Using r = cmd.ExecuteReader()
-                    While r.Read()
-                        values.Add(CLng(r(0)))
-                    End While
-                End Using
-            End Using
-        End Using
+        Dim r As Object = Command(sql, New Object() {}).ExecuteReader()
+        While r.Read()
+            values.Add(CLng(r(0)))
+        End While
+        r.Close()
         Return values
     End Function
 End Module
