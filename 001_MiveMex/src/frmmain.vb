@@ -31,8 +31,13 @@ Public Class frmmain
 
         x = MyObject.IsMainValid(strproductcode, App_path(), strdrive)
         If x = True Then
-            Dim frmsingleuserobj As New frmsingleuser
-            frmsingleuserobj.Show()
+            If gblnmuser Then
+                Dim frmmuser As New frmmultiuserlogin
+                frmmuser.Show()
+            Else
+                Dim frmsingleuserobj As New frmsingleuser
+                frmsingleuserobj.Show()
+            End If
             Me.Dispose(False)
         Else
             System.Windows.Forms.Application.Exit()

@@ -65,6 +65,7 @@ Module modcon
             ' fetch_custquest reopen it when it is closed, and the other routines expect it to be
             ' open already.
             con.Open()
+            fetchadvoptfrom_xmlfile()
         Catch ex As Exception
         End Try
 
