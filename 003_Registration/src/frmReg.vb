@@ -266,7 +266,8 @@ Public Class frmReg
         Try
             Dim myProcess As New Process
 
-            myProcess.StartInfo.FileName = ProcessPath
+            ' GetFullPath gives Mono (MONO_IOMAP=all) the path with "/", so the started program gets its own folder.
+            myProcess.StartInfo.FileName = Path.GetFullPath(ProcessPath)
             myProcess.Start()
 
             myProcess.WaitForExit()
