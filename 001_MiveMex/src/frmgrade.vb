@@ -73,7 +73,7 @@ Public Class frmgrade
         Dim objNewmode As New frmmode
 
         objNewmode.Show()
-        Me.Dispose(False)
+        Me.Dispose()
 
 
     End Sub
@@ -1299,7 +1299,7 @@ Public Class frmgrade
             Dim objfrmexam As New frmexam
             objfrmexam.WindowState = Me.WindowState
             objfrmexam.Show()
-            Me.Dispose(False)
+            Me.Dispose()
             Exit Sub
 
         End If
@@ -1805,7 +1805,7 @@ Public Class frmgrade
 
                 End If
 
-                Me.Dispose(False)
+                Me.Dispose()
 
         End Select
 
@@ -1892,7 +1892,7 @@ Public Class frmgrade
             Dim review As New frmexam
             review.WindowState = Me.WindowState
             review.Show()
-            Me.Dispose(False)
+            Me.Dispose()
 
         End If
     End Sub
