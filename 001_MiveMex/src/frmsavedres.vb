@@ -132,7 +132,7 @@ Public Class frmsavedres
 
         gstrmuser = dt1.Rows.Item(currowind).Item("CandidateName")
         gstrExamName = dt1.Rows.Item(currowind).Item("ExamName")
-        gstrExamDate = dt1.Rows.Item(currowind).Item("ExDate")
+        gstrExamDate = Date.ParseExact(dt1.Rows.Item(currowind).Item("ExDate"), "M/d/yy", Nothing)
         gstrExamTime = dt1.Rows.Item(currowind).Item("ExTime")
 
         Dim sScore, sPassScore, sMaxScore, sPercent As Short
@@ -174,7 +174,7 @@ Public Class frmsavedres
 
         gstrsuser = dt1.Rows.Item(currowind).Item("CandidateName")
         gstrExamName = dt1.Rows.Item(currowind).Item("ExamName")
-        gstrExamDate = dt1.Rows.Item(currowind).Item("ExDate")
+        gstrExamDate = Date.ParseExact(dt1.Rows.Item(currowind).Item("ExDate"), "M/d/yy", Nothing)
         gstrExamTime = dt1.Rows.Item(currowind).Item("ExTime")
 
         Dim sScore, sPassScore, sMaxScore, sPercent As Short
