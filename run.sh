@@ -6,7 +6,7 @@
 #   bash run.sh exam           build, then start the exam program
 #   bash run.sh registration   build, then start the Registration program
 # The programs run with MONO_IOMAP=all (backslash paths), stubs/bin on PATH (notepad, explorer.exe),
-# the stand-in web server as http_proxy, and xchm as Mono's help viewer.
+# the stand-in web server as http_proxy, xchm as Mono's help viewer, and CUPS's PDF printer as the default.
 set -euo pipefail
 here=$(cd "$(dirname "$0")" && pwd)
 cd "$here"
@@ -39,11 +39,24 @@ webserver() {
     fi
 }
 
+# Printing goes through CUPS: when it is installed, start cupsd and make Debian's cups-pdf printer (a PDF
+# in ~/PDF) the default.
+printer() {
+    command -v cupsd >/dev/null || return 0
+    if ! lpstat -r 2>/dev/null | grep -q "scheduler is running"; then
+        cupsd
+        for _ in $(seq 50); do lpstat -r 2>/dev/null | grep -q "scheduler is running" && break; sleep 0.1; done
+    fi
+    lpstat -v PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -m lsb/usr/cups-pdf/CUPS-PDF_opt.ppd
+    lpadmin -d PDF
+}
+
 case "${1:-build}" in
     build) build ;;
     test)
         build
         webserver
+        printer || echo "run.sh: no PDF printer; the print test will fail" >&2
         log=$(mktemp)
         status=0
         for t in MiveMex Registration; do
@@ -54,7 +67,7 @@ case "${1:-build}" in
         rm -f "$log"
         exit $status
         ;;
-    exam) build; webserver; cd "$exam_out"; exec mono MiveMex.exe ;;
+    exam) build; webserver; printer || true; cd "$exam_out"; exec mono MiveMex.exe ;;
     registration) build; webserver; cd "$reg_out"; exec mono Registration.exe ;;
     *) echo "usage: bash run.sh build|test|exam|registration" >&2; exit 2 ;;
 esac
