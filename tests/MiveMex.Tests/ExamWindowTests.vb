@@ -54,11 +54,13 @@ Public Class ExamWindowTests
         GetType(frmexam).GetField("mintExamSec", Hidden).SetValue(f, s)
     End Sub
 
+    ''' <summary>The answer numbers (Tag) of the checked boxes in order, or of all boxes as shown.</summary>
     Private Shared Function Tags(ByVal boxes As IEnumerable(Of ButtonBase), Optional ByVal checkedOnly As Boolean = True) As List(Of Long)
         Dim values = boxes.Where(Function(b) Not checkedOnly OrElse CBool(CObj(b).Checked)).Select(Function(b) CLng(Val(b.Tag)))
         Return If(checkedOnly, values.OrderBy(Function(v) v), values).ToList()
     End Function
 
+    ''' <summary>Checks exactly the boxes with these answer numbers, as the user's clicks would.</summary>
     Private Shared Sub Pick(ByVal boxes As IEnumerable(Of ButtonBase), ParamArray tagValues() As Long)
         For Each b In boxes
             CObj(b).Checked = tagValues.Contains(CLng(Val(b.Tag)))
