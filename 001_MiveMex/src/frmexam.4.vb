@@ -383,7 +383,7 @@ Partial Public Class frmexam
     Private Sub disp_bookmarkedques()
 
         Dim strsql As String
-        strsql = "SELECT count(*) FROM BookMarkExam where QId = " & gintqid
+        strsql = "SELECT count(*) FROM " & IIf(gblnExamMode, "BookMarkExam", "BookMark") & " where QId = " & gintqid
 
         Dim com As New OleDb.OleDbCommand(strsql, con)
         Dim dr As OleDb.OleDbDataReader = com.ExecuteReader

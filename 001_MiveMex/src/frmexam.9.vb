@@ -208,17 +208,19 @@ Partial Public Class frmexam
     ''' </summary>
     Private Sub insert_bookmarktable()
         Dim cmd As OleDb.OleDbCommand
+        ' Exam mode keeps its bookmarks in BookMarkExam, learn mode in BookMark.
+        Dim strtbl As String = IIf(gblnExamMode, "BookMarkExam", "BookMark")
         If chkbookmarkques.CheckState = CheckState.Checked Then
-            cmd = New OleDb.OleDbCommand("SELECT count(*) FROM BookMarkExam where QId = " & gintqid, con)
+            cmd = New OleDb.OleDbCommand("SELECT count(*) FROM " & strtbl & " where QId = " & gintqid, con)
             Dim rs As OleDb.OleDbDataReader = cmd.ExecuteReader()
             rs.Read()
             If rs.Item(0) = 0 Then
-                cmd = New OleDb.OleDbCommand("INSERT INTO BookMarkExam (QId) VALUES (" & gintqid & ")", con)
+                cmd = New OleDb.OleDbCommand("INSERT INTO " & strtbl & " (QId) VALUES (" & gintqid & ")", con)
                 cmd.ExecuteNonQuery()
                 rs.Close()
             End If
         ElseIf chkbookmarkques.CheckState = CheckState.Unchecked Then
-            cmd = New OleDb.OleDbCommand("Delete from BookMarkExam where QId = " & gintqid, con)
+            cmd = New OleDb.OleDbCommand("Delete from " & strtbl & " where QId = " & gintqid, con)
             cmd.ExecuteNonQuery()
             chkbookmarkques.CheckState = CheckState.Unchecked
         End If
