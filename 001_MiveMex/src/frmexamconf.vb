@@ -373,6 +373,8 @@ Public Class frmexamconf
     End Sub
 
     Private Sub frmexamconf_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        ' Mono raises this also when OK disposes the dialog; OK has opened the mode screen already.
+        If IsDisposed Then Exit Sub
         Dim cancel As Boolean = e.Cancel
         Select Case e.CloseReason
             ' Cancel calls Close, so it also ends up here. It returns to mode selection and

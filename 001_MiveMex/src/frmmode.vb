@@ -400,7 +400,7 @@ Public Class frmmode
         If rdolearnmode.Checked = True Then
             Dim frmstime As New frmsettings
             frmstime.Show()
-            Me.Dispose(False)
+            Me.Dispose()
         ElseIf rdoexammode.Checked = True Then
             gblnExamMode = True
             proctosetexamcond()
@@ -506,23 +506,23 @@ Public Class frmmode
             If rdoexam(i).Checked = True Then
                 frmexam.Text = "Exam" & CStr(i + 1)
                 frmexam.Show()
-                Me.Dispose(False)
+                Me.Dispose()
             End If
         Next
         If rdofinalexam.Checked = True Then
             frmexam.Text = "Final Exam"
             frmexam.Show()
-            Me.Dispose(False)
+            Me.Dispose()
         End If
         If rdobookmarkexam.Checked = True Then
             frmexam.Text = "Bookmarked Questions Exam"
             frmexam.Show()
-            Me.Dispose(False)
+            Me.Dispose()
         End If
         If rdoincorquesexam.Checked = True Then
             frmexam.Text = "Incorrectly Answered Questions Exam"
             frmexam.Show()
-            Me.Dispose(False)
+            Me.Dispose()
         End If
     End Sub
 
@@ -623,7 +623,7 @@ Public Class frmmode
         If rdolearnmode.Checked = True Then
             Dim frmstime As New frmsettings
             frmstime.Show()
-            Me.Dispose(False)
+            Me.Dispose()
         End If
     End Sub
 

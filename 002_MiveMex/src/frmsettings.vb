@@ -288,7 +288,7 @@ Public Class frmsettings
         gintExTotQues = CType(txtnoofques.Text, Int16)
         frmexam.Show()
         Me.Cursor = Cursors.Default
-        Me.Dispose(False)
+        Me.Dispose()
     End Sub
 
     Private Sub procto_updatebookmarkflag()
@@ -370,7 +370,7 @@ Public Class frmsettings
             Case CloseReason.UserClosing
                 Dim frmmode1 As New frmmode
                 frmmode1.Show()
-                Me.Dispose(False)
+                Me.Dispose()
         End Select
         ' This writes back the value e.Cancel had on entry, so the handler itself never cancels
         ' the close.
