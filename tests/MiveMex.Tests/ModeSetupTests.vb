@@ -24,7 +24,7 @@ Public Class ModeSetupTests
             admin.Add(Scalar("select " & c & " from AdminConfig where [Index]=1"))
         Next
         For Each t In {"BookMark", "BookMarkExam", "incorrectquesexam", "Cust_Ques"}
-            Write("delete from " & t)
+            Exec("delete from " & t)
         Next
         modcon.gblnmuser = False
         ' The exam window loads these pictures from the program folder. While the build has none,
@@ -44,12 +44,12 @@ Public Class ModeSetupTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         CloseAll()
-        Write("update AdminDef set ExamsDef=? where [Index]=1", examsDef)
+        Exec("update AdminDef set ExamsDef=? where [Index]=1", examsDef)
         For i As Integer = 0 To AdminCols.Length - 1
-            Write("update AdminConfig set " & AdminCols(i) & "=? where [Index]=1", admin(i))
+            Exec("update AdminConfig set " & AdminCols(i) & "=? where [Index]=1", admin(i))
         Next
         For Each t In {"BookMark", "BookMarkExam", "incorrectquesexam", "Cust_Ques"}
-            Write("delete from " & t)
+            Exec("delete from " & t)
         Next
         For Each p In madePictures
             Unlink(p)
@@ -65,8 +65,8 @@ Public Class ModeSetupTests
 
     <Fact>
     Public Sub ModeScreen_ShowsTheExamsAndClearsBookmarkedAndIncorrectQuestions()
-        Write("insert into BookMarkExam (QId) values (3)")
-        Write("insert into incorrectquesexam (QId) values (4)")
+        Exec("insert into BookMarkExam (QId) values (3)")
+        Exec("insert into incorrectquesexam (QId) values (4)")
         Dim mode As frmmode = ShowMode()
         Assert.Equal("CCNA Routing and Switching Practice Tests", mode.grpmode.Text)
         Assert.Equal({"Exam1", "Exam2", "Final Exam", "Bookmarked Questions only", "Incorrect Questions only"}, Radios(mode).Select(Function(r) r.Text))
@@ -93,14 +93,14 @@ Public Class ModeSetupTests
 
     <Fact>
     Public Sub ModeScreen_FollowsAdminConfigAndTheAdministratorFlags()
-        Write("update AdminConfig set LearnMode=0, Exams=3 where [Index]=1")
+        Exec("update AdminConfig set LearnMode=0, Exams=3 where [Index]=1")
         Dim mode As frmmode = ShowMode()
         Assert.False(mode.rdolearnmode.Enabled OrElse mode.mnulearnmode.Enabled)
         Assert.True(mode.rdoexammode.Checked)
         Assert.Equal(6, Radios(mode).Count)
         Assert.Equal(6, mode.mnuexammode.DropDownItems.Count)
 
-        Write("update AdminConfig set LearnMode=1, ExamMode=0, Exams=2 where [Index]=1")
+        Exec("update AdminConfig set LearnMode=1, ExamMode=0, Exams=2 where [Index]=1")
         mode = ShowMode()
         Assert.False(mode.rdoexammode.Enabled OrElse mode.mnuexammode.Enabled)
         Assert.True(mode.rdolearnmode.Checked)
@@ -108,7 +108,7 @@ Public Class ModeSetupTests
 
         ' Multi-user: the administrator can turn off learn mode, the configuration and the reports, and
         ' leave only the final exam.
-        Write("update AdminConfig set ExamMode=1 where [Index]=1")
+        Exec("update AdminConfig set ExamMode=1 where [Index]=1")
         modcon.gblnmuser = True
         modcon.gblndislmode = True
         modcon.gblnenafexam = True
@@ -127,11 +127,11 @@ Public Class ModeSetupTests
     <Fact>
     Public Sub ExamMode_StartsEachExamWithItsQuestionsAndTitle()
         ' One question per exam: Exam2 is QId 2, and the final exam draws from Exam1's block, QId 1.
-        Write("update AdminConfig set NofQues=1 where [Index]=1")
-        Write("insert into BookMarkExam (QId) values (7)")
-        Write("insert into BookMarkExam (QId) values (2)")
-        Write("insert into incorrectquesexam (QId) values (13)")
-        Write("insert into incorrectquesexam (QId) values (8)")
+        Exec("update AdminConfig set NofQues=1 where [Index]=1")
+        Exec("insert into BookMarkExam (QId) values (7)")
+        Exec("insert into BookMarkExam (QId) values (2)")
+        Exec("insert into incorrectquesexam (QId) values (13)")
+        Exec("insert into incorrectquesexam (QId) values (8)")
         Dim cases = {Tuple.Create(1, "Exam2", New List(Of Long) From {2}),
                      Tuple.Create(2, "Final Exam", New List(Of Long) From {1}),
                      Tuple.Create(3, "Bookmarked Questions Exam", New List(Of Long) From {2, 7}),
@@ -240,7 +240,7 @@ Public Class ModeSetupTests
     <Fact>
     Public Sub ExamConfiguration_RefusesValuesOutsideTheLimits()
         ' The exam count is refused only between 10 and a default above it.
-        Write("update AdminDef set ExamsDef=12 where [Index]=1")
+        Exec("update AdminDef set ExamsDef=12 where [Index]=1")
         Dim conf As frmexamconf = Refusals({Tuple.Create("txtnoofexams", "11"), Tuple.Create("txtnoofqusperexam", "15"), Tuple.Create("txtpasspercentage", "101"),
                                             Tuple.Create("txtmaxscore", "1001"), Tuple.Create("txtmaxtime", "1000")})
         Assert.Equal({"Number of exams should be less than the default number of exams", "Number of questions per exam cannot be greater than total question",
@@ -409,16 +409,6 @@ Public Class ModeSetupTests
         Assert.Equal(before, Scalar("select group_concat(ExamName||NofQues||PassPercentage||MaxScore||MaxTime||BeginScore||IntScore||ExpScore||Exams) from AdminConfig"))
         Return conf
     End Function
-
-    ''' <summary>
-    ''' Writes to the database once the readers the program left open are finalized: an open reader
-    ''' keeps a read lock that would block this second connection.
-    ''' </summary>
-    Private Shared Sub Write(ByVal sql As String, ParamArray args() As Object)
-        GC.Collect()
-        GC.WaitForPendingFinalizers()
-        Exec(sql, args)
-    End Sub
 
     Private Shared Function Box(ByVal conf As frmexamconf, ByVal name As String) As TextBox
         Return CType(GetType(frmexamconf).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(conf), TextBox)
