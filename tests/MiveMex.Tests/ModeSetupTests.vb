@@ -14,7 +14,6 @@ Public Class ModeSetupTests
         "IntScore", "ExpScore", "Exams", "LearnMode", "ExamMode", "Previous", "Review", "BookmarkDef", "Pausetimerdef"}
     Private ReadOnly admin As New List(Of Object)
     Private ReadOnly examsDef As Object = Scalar("select ExamsDef from AdminDef where [Index]=1")
-    Private ReadOnly madePictures As New List(Of String)
     Private ReadOnly shown As New List(Of String)
 
     Public Sub New()
@@ -27,16 +26,17 @@ Public Class ModeSetupTests
             Exec("delete from " & t)
         Next
         modcon.gblnmuser = False
-        ' The exam window loads these pictures from the program folder. While the build has none,
-        ' blank ones are made; GDI+ opens the program's "\" path literally, so under that name too.
-        Dim dir As String = MiveMex.My.MyProject.Application.Info.DirectoryPath
+        ' The exam window loads these pictures from the program's folder. Where this run has none, blank
+        ' ones are made (in the runner's copy of that folder, which it removes afterwards); GDI+ opens
+        ' the program's "\" path literally, so under that name too. (Not My.Application.Info here: its
+        ' folder would stay the one of the assembly that first asks.)
+        Dim dir As String = Path.GetDirectoryName(GetType(frmexam).Assembly.Location)
         For Each n In {"toggleblack.jpg", "togglewhite.jpg", "fullscreen.jpg", "normalscreen.jpg"}
             If Not File.Exists(Path.Combine(dir, n)) Then
                 For Each p In {Path.Combine(dir, n), dir & "\" & n}
                     Using b As New Drawing.Bitmap(2, 2)
                         b.Save(p, Drawing.Imaging.ImageFormat.Png)
                     End Using
-                    madePictures.Add(p)
                 Next
             End If
         Next
@@ -50,9 +50,6 @@ Public Class ModeSetupTests
         Next
         For Each t In {"BookMark", "BookMarkExam", "incorrectquesexam", "Cust_Ques"}
             Exec("delete from " & t)
-        Next
-        For Each p In madePictures
-            Unlink(p)
         Next
         modcon.gblnmuser = False
         modcon.gblndislmode = False
@@ -348,11 +345,6 @@ Public Class ModeSetupTests
     End Sub
 
     ' ---- helpers ----
-
-    ''' <summary>Removes a file by its literal name (File.Delete would map "\" to "/").</summary>
-    <Runtime.InteropServices.DllImport("libc", EntryPoint:="unlink")>
-    Private Shared Function Unlink(ByVal path As String) As Integer
-    End Function
 
     Private Shared Sub CloseAll()
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
