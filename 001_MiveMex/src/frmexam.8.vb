@@ -403,7 +403,9 @@ Partial Public Class frmexam
 	Private Sub lbldragtype3ans_dragleave(ByVal sender As System.Object, ByVal e As System.EventArgs)
 		Dim lblans As Label
 		lblans = DirectCast(sender, Label)
-		lblans.BackColor = Color.LightGray
+		If lblans.Text = "" Then
+			lblans.BackColor = Color.LightGray
+		End If
 	End Sub
 	'-----------
 
