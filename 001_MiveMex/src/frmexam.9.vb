@@ -191,12 +191,10 @@ Partial Public Class frmexam
         Do While i <= 9
             If lbldragtype2ans(i).Visible = True Then
                 lblcaption = lbldragtype2ans(i).Text
-                ' Empty slots are skipped, so their stored AnsSel is left as it was.
-                If lblcaption <> "" Then
-                    cmd = New OleDb.OleDbCommand("update DragNDrop1 set Anssel=? where Qid=" & gintqid & " and AnsInd=" & i + 1, con)
-                    cmd.Parameters.AddWithValue("@Anssel", lblcaption)
-                    cmd.ExecuteNonQuery()
-                End If
+                ' Empty slots are saved empty too, so a Reset answer does not come back.
+                cmd = New OleDb.OleDbCommand("update DragNDrop1 set Anssel=? where Qid=" & gintqid & " and AnsInd=" & i + 1, con)
+                cmd.Parameters.AddWithValue("@Anssel", lblcaption)
+                cmd.ExecuteNonQuery()
             End If
             i = i + 1
         Loop
@@ -253,8 +251,8 @@ Partial Public Class frmexam
     End Sub
 
     ''' <summary>
-    ''' Clears only the visible slots and does not touch the database. The blank captions make
-    ''' save_dragtype3ans skip these slots.
+    ''' Clears only the visible slots and does not touch the database. save_dragtype3ans then stores
+    ''' the blank captions.
     ''' </summary>
     Private Sub dispdefaultansfor_dragtype3ques()
         Dim cmd As OleDb.OleDbCommand
