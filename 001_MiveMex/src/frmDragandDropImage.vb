@@ -170,7 +170,7 @@ Public Class frmDragandDropImage
             ' A maximum height of 0 means no height limit, so the question wraps to the panel
             ' width less 30 and grows downward. The picture is then placed 25 below it.
             lblQuestion.MaximumSize = New Size(((panelquestion.Width) - 30), 0)
-            PicboxQuestion.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\" & drdragdropimgq.Item("ImgPathType1"))
+            PicboxQuestion.Image = Image.FromFile(My.Application.Info.DirectoryPath & "/" & drdragdropimgq.Item("ImgPathType1"))
 
             ' AutoSize sizes the picture box to the image, so target coordinates are in image
             ' pixels.
@@ -522,7 +522,7 @@ there:
         drimg.Read()
         If drimg.HasRows = True Then
             picboxcorans.Visible = True
-            picboxcorans.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\" & drimg.Item("ImgPathType1"))
+            picboxcorans.Image = Image.FromFile(My.Application.Info.DirectoryPath & "/" & drimg.Item("ImgPathType1"))
             picboxcorans.SizeMode = PictureBoxSizeMode.AutoSize
             picboxcorans.Top = lblrevcorans.Top + lblrevcorans.Height + 25
 
