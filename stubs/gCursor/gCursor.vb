@@ -127,14 +127,16 @@ Namespace Global.gCursorLib
             Dim fmt As New StringFormat
             fmt.Alignment = HAlign(gTextAlignment)
             fmt.LineAlignment = VAlign(gTextAlignment)
-            If Not gTextMultiline Then fmt.FormatFlags = StringFormatFlags.NoWrap
+            ' libgdiplus draws a line a few pixels wider than it measures it: no clipping, and 3 pixels to spare.
+            fmt.FormatFlags = StringFormatFlags.NoClip
+            If Not gTextMultiline Then fmt.FormatFlags = fmt.FormatFlags Or StringFormatFlags.NoWrap
             Dim sz As SizeF
             Using probe As New Bitmap(1, 1), g As Graphics = Graphics.FromImage(probe)
                 sz = g.MeasureString(txt, fnt, If(gTextMultiline, 240, 2000), fmt)
             End Using
             Dim pad As Integer = 4
             Dim shadow As Integer = If(gBoxShadow, 3, 0)
-            Dim w As Integer = Math.Min(400, CInt(Math.Ceiling(sz.Width)) + 2 * pad)
+            Dim w As Integer = Math.Min(400, CInt(Math.Ceiling(sz.Width)) + 2 * pad + 3)
             Dim h As Integer = Math.Min(240, CInt(Math.Ceiling(sz.Height)) + 2 * pad)
             Dim bmp As New Bitmap(w + shadow, h + shadow, System.Drawing.Imaging.PixelFormat.Format32bppArgb)
             Using g As Graphics = Graphics.FromImage(bmp)
