@@ -30,6 +30,13 @@ Public Class frmflashsim1
 
 
     Private Sub frmflashsim1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The control is told the exhibit to play by its path: the program folder and the current
+        ' question's ExhibitPath.
+        Dim cmd As New OleDb.OleDbCommand("select ExhibitPath from Questions where QId=?", con)
+        cmd.Parameters.AddWithValue("?", gintqid)
+        Dim dr As OleDb.OleDbDataReader = cmd.ExecuteReader
+        If dr.Read() Then NetworkplusSimulator1.applicationpath = My.Application.Info.DirectoryPath & "\" & dr(0)
+        dr.Close()
         ' Load runs before the window is first shown, so the simulator starts as the form opens.
         NetworkplusSimulator1.call_simulator()
     End Sub
