@@ -20,8 +20,9 @@ Public Class frmsimlet1
     Dim msngsize As Single
 
     ''' <summary>
-    ''' Everything is read here, so each showing reads the current gintqid. The form disposes
-    ''' itself when closed, so the default instance frmsimlet1 is a new form the next time.
+    ''' Everything is read here, so each showing of the default instance frmsimlet1 reads the
+    ''' current gintqid. The closed dialog is not disposed: the exam clock may close it from its
+    ''' own message loop and then open frmgrade, which Mono ties to that dialog's window.
     ''' </summary>
     Private Sub frmsimlet1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Review and results show the correct answers and store nothing.
@@ -82,6 +83,13 @@ Public Class frmsimlet1
         Dim j As Integer
 
         mintsubqids.Clear()
+        mintsubqid = -1
+        ' The buttons of the simlet shown last time go first.
+        If butsubques IsNot Nothing Then
+            For j = 0 To UBound(butsubques)
+                panelsubques.Controls.Remove(butsubques(j))
+            Next
+        End If
         cmd = New OleDbCommand("select SubQid from Simlet_SubQus where Qid=? order by SubQid", con)
         cmd.Parameters.AddWithValue("?", gintqid)
         dr = cmd.ExecuteReader
@@ -350,11 +358,5 @@ Public Class frmsimlet1
 
     Private Sub frmsimlet1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         save_simletans()
-    End Sub
-
-    Private Sub frmsimlet1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
-        ' A closed dialog is only hidden. Disposing it makes frmsimlet1 (the default instance) a new
-        ' form the next time it is used.
-        Me.Dispose()
     End Sub
 End Class
