@@ -14,9 +14,7 @@ Public Class frmexhibit
         dr = cmd.ExecuteReader()
         If dr.Read() Then
             If dr(0) <> "NA" Then
-                ' Read through the file API, which maps the "\" under Mono; GDI+ (PictureBox.Load) would
-                ' open the joined path as it is.
-                picexhibit.Image = Image.FromStream(New IO.MemoryStream(IO.File.ReadAllBytes(My.Application.Info.DirectoryPath & "\" & dr(0))))
+                picexhibit.Load(My.Application.Info.DirectoryPath & "/" & dr(0))
             End If
         End If
         dr.Close()
