@@ -12,7 +12,7 @@ Public Class SimulationTests
     Private ReadOnly simfile As String = CStr(modcon.App_path()).Replace("\", "/") & "/Simures/Sim_5.txt"
     ' A fault in a form's own handlers goes to Application.ThreadException, where the program's
     ' My.Application (made by any use of My.Application.Info) shows a box and the test would hang:
-    ' while these tests run, only OnUiFault takes it.
+    ' while these tests run, only the handler set in New takes it.
     Private Shared ReadOnly handlers As FieldInfo = GetType(Application).GetField("ThreadException", BindingFlags.NonPublic Or BindingFlags.Static)
     Private ReadOnly others As Object = handlers.GetValue(Nothing)
     Private uifault As Runtime.ExceptionServices.ExceptionDispatchInfo
@@ -86,6 +86,7 @@ Public Class SimulationTests
         If fault IsNot Nothing Then fault.Throw()
     End Sub
 
+    ''' <summary>The program's My.Application.Info.DirectoryPath (asked here, it would fix that folder to this assembly's).</summary>
     Private Shared Function ProgramFolder() As String
         Return Path.GetDirectoryName(GetType(modcon).Assembly.Location)
     End Function
