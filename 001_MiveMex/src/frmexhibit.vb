@@ -14,7 +14,7 @@ Public Class frmexhibit
         dr = cmd.ExecuteReader()
         If dr.Read() Then
             If dr(0) <> "NA" Then
-                picexhibit.Load(My.Application.Info.DirectoryPath & "\" & dr(0))
+                picexhibit.Load(My.Application.Info.DirectoryPath & "/" & dr(0))
             End If
         End If
         dr.Close()
