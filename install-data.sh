@@ -45,7 +45,7 @@ command -v sqlite3 >/dev/null || { echo "install-data.sh: sqlite3 is missing (ap
 
 # Question files, read from the program folder.
 question_files=(exhibit1.png exhibit9.jpg testlet3.png dt1topology6.png
-                sim5.con sim5exhibit.png wap12.swf wap12.png)
+                sim5.con sim5exhibit.png wap12.swf wap12.png dt1exhibit6.con dt1exhibit6.png)
 
 app_path="$common/QuadeRen.com/ITESetup/200-125(CCNA)/ExamSim"
 log_dir="$common/MiveMexs.com/ITESetup"

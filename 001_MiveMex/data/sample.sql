@@ -131,7 +131,7 @@ INSERT INTO Simulator_commands ("Index", QId, DevName, CmdPmt, Command, Response
 -- Q6 DT1: image dt1topology6.png (400x300); targets 1..3 (Dispcoranssrno = own AnsSrNo), 4 = distractor.
 INSERT INTO Type1ImagePath (Qid, QName, ImgPathType1, conf_filepath) VALUES
  (6, 'Drag each device onto its place in the topology: box 1 (top left) is the device that joins the LAN to the WAN, box 2 (centre) connects the hosts of the LAN, box 3 (bottom right) is an end host. One device is not used.',
-  'dt1topology6.png', 'NA');
+  'dt1topology6.png', 'dt1exhibit6.con');
 INSERT INTO coordinates (Qid, Ctltype, CtlVisible, CtlTop, CtlLeft, CtlWidth, CtlHeight) VALUES
  (6, 'PictureBox', 1, 0, 0, 400, 300),
  (6, 'Label', 1, 30, 20, 110, 24),
