@@ -126,14 +126,7 @@ Public Class DragDropTests
             Run(f, "frmDragandDropImage_Load", f, EventArgs.Empty)
             Assert.Equal("Hub", Labels(f, "lbldragans")(2).Text)
             ' Reset asks first: answer Yes in the box, then Save & Close.
-            Using yes As New Timer With {.Interval = 300}
-                AddHandler yes.Tick, Sub()
-                                         Dim b = Application.OpenForms.Cast(Of Form)().SelectMany(Function(w) w.Controls.OfType(Of Button)()).FirstOrDefault(Function(x) x.Text = "Yes")
-                                         If b IsNot Nothing Then yes.Stop() : b.PerformClick()
-                                     End Sub
-                yes.Start()
-                f.cmdReset.PerformClick()
-            End Using
+            Answering(AddressOf f.cmdReset.PerformClick, "Yes")
             f.cmdSave.PerformClick()
         End Using
         Assert.Equal(New List(Of Long) From {0, 0, 0, 0}, Column("select AnsSel from DragDropType1 where Qid=6 order by AnsSrNo"))

@@ -71,48 +71,6 @@ Public Class ExamWindowTests
         Return Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/webserver/posts"))
     End Function
 
-    ''' <summary>Runs job; each step acts on the next modal window (message box or dialog) that comes up and
-    ''' returns True when it took it. After 20 s a window still up is closed, and the step count fails.</summary>
-    Private Sub Drive(ByVal job As Action, ByVal ParamArray steps() As Func(Of Form, Boolean))
-        Dim done As Integer = 0, last As Form = Nothing, started As DateTime = DateTime.Now
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim top = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(w) w.Visible AndAlso w.Modal)
-                               If top Is Nothing Then Return
-                               If (DateTime.Now - started).TotalSeconds > 20 Then
-                                   top.BeginInvoke(New Action(AddressOf top.Close))
-                               ElseIf top IsNot last AndAlso done < steps.Length AndAlso steps(done)(top) Then
-                                   last = top
-                                   done += 1
-                               End If
-                           End Sub
-        t.Start()
-        Try
-            job()
-        Finally
-            t.Dispose()
-        End Try
-        Assert.Equal(steps.Length, done)
-    End Sub
-
-    Private Function Answer(ByVal button As String) As Func(Of Form, Boolean)
-        Return Function(w As Form)
-                   If w.GetType().Name <> "MessageBoxForm" Then Return False
-                   shown.Add(CStr(w.GetType().GetField("msgbox_text", Hidden).GetValue(w)))
-                   Dim b As Button = w.Controls.OfType(Of Button)().First(Function(c) c.Text = button)
-                   w.BeginInvoke(New Action(AddressOf b.PerformClick))
-                   Return True
-               End Function
-    End Function
-
-    Private Shared Function OnForm(Of T As Form)(ByVal act As Action(Of T)) As Func(Of Form, Boolean)
-        Return Function(w As Form)
-                   If Not TypeOf w Is T Then Return False
-                   w.BeginInvoke(New Action(Sub() act(CType(w, T))))
-                   Return True
-               End Function
-    End Function
-
     <Fact>
     Public Sub Answers_SavedOnMovesAndShownAgain_SingleMultipleAndTestlet()
         Dim f = Sit(True, 3, randomAnswers:=True)
@@ -149,17 +107,17 @@ Public Class ExamWindowTests
         f.butnext.PerformClick()
         f.butnext.PerformClick()
         Assert.Equal("3 of 3", f.lblqidslno.Text)
-        Drive(Sub() f.butnext.PerformClick(), Answer("OK"))
+        Drive(Sub() f.butnext.PerformClick(), Answer("OK", shown))
         Assert.Equal("3 of 3", f.lblqidslno.Text)
         Assert.False(f.butnext.Enabled)
         f.butprev.PerformClick()
         f.butprev.PerformClick()
         Assert.Equal("1 of 3", f.lblqidslno.Text)
         Pick(modcon.rdomcsa, 2)
-        Drive(Sub() f.butexit.PerformClick(), Answer("No"))
+        Drive(Sub() f.butexit.PerformClick(), Answer("No", shown))
         Assert.False(f.IsDisposed)
         Assert.Empty(Column("select QId from AnsSelected"))
-        Drive(Sub() f.butexit.PerformClick(), Answer("Yes"))
+        Drive(Sub() f.butexit.PerformClick(), Answer("Yes", shown))
         Assert.True(f.IsDisposed)
         Assert.False(f.Visible)
         Assert.Single(Application.OpenForms.OfType(Of frmgrade)())
@@ -203,7 +161,7 @@ Public Class ExamWindowTests
         Drive(Sub() f.butnotes.PerformClick(), OnForm(Of frmnotes)(Sub(n)
                                                                       n.txtnotes.Text = "OSPF"
                                                                       n.butsave.PerformClick()
-                                                                  End Sub), Answer("OK"))
+                                                                  End Sub), Answer("OK", shown))
         Assert.Equal("OSPF", Scalar("select notesfor_ques from User_Notes where Qid=1"))
         f.butnext.PerformClick()
         Assert.Null(f.butnotes.Image)
@@ -213,10 +171,10 @@ Public Class ExamWindowTests
                                                                       seen = n.txtnotes.Text
                                                                       n.txtnotes.Text = "OSPF wins"
                                                                       n.butsave.PerformClick()
-                                                                  End Sub), Answer("OK"))
+                                                                  End Sub), Answer("OK", shown))
         Assert.Equal("OSPF", seen)
         Assert.Equal("OSPF wins", Scalar("select notesfor_ques from User_Notes where Qid=1"))
-        Drive(Sub() f.butnotes.PerformClick(), OnForm(Of frmnotes)(Sub(n) n.butdel.PerformClick()), Answer("OK"))
+        Drive(Sub() f.butnotes.PerformClick(), OnForm(Of frmnotes)(Sub(n) n.butdel.PerformClick()), Answer("OK", shown))
         Assert.Equal(0L, CLng(Scalar("select count(*) from User_Notes")))
         Assert.Equal({"User Notes has been saved", "User Notes has been updated", "User notes for question id 1 is deleted"}, shown)
     End Sub
@@ -230,7 +188,7 @@ Public Class ExamWindowTests
         f.butshowans.PerformClick()
         Assert.Empty(Tags(modcon.rdomcsa))
         Pick(modcon.rdomcsa, 3)
-        Drive(Sub() f.butreset.PerformClick(), Answer("Yes"))
+        Drive(Sub() f.butreset.PerformClick(), Answer("Yes", shown))
         Assert.Empty(Tags(modcon.rdomcsa))
         ' TL: hiding the shown answer also clears the saved selections and scores.
         f.butnext.PerformClick()
@@ -293,7 +251,7 @@ Public Class ExamWindowTests
                   copied = n.lbltime.Text
                   SetClock(f, 0, 0, 0)
                   Run(f, "tmrexamtime_Tick", f.tmrexamtime, EventArgs.Empty)
-              End Sub), Answer("OK"))
+              End Sub), Answer("OK", shown))
         Assert.Equal("00:00:58", copied)
         Assert.Equal({"Sorry! You have exceeded the given time. The exam will end now"}, shown)
         Assert.False(MiveMex.My.MyProject.Forms.frmnotes.Visible)
@@ -368,16 +326,16 @@ Public Class ExamWindowTests
         Dim f = Sit(True, 3)
         Dim before = Posts()
         Drive(Sub() Run(f, "lblfeedback_Click", f.lblfeedback, EventArgs.Empty),
-              OnForm(Of frmsendfeedback)(Sub(d) d.butsend.PerformClick()), Answer("OK"),
+              OnForm(Of frmsendfeedback)(Sub(d) d.butsend.PerformClick()), Answer("OK", shown),
               OnForm(Of frmsendfeedback)(Sub(d)
                                              d.txtfromadd.Text = "student@example"
                                              d.txtbody.Text = "Option B is unclear"
                                              d.butsend.PerformClick()
-                                         End Sub), Answer("OK"),
+                                         End Sub), Answer("OK", shown),
               OnForm(Of frmsendfeedback)(Sub(d)
                                              d.txtfromadd.Text = "student@example.com"
                                              d.butsend.PerformClick()
-                                         End Sub), Answer("OK"))
+                                         End Sub), Answer("OK", shown))
         Assert.Equal({"From address cannot be blank", "Please check the email id"}, shown.Take(2))
         Dim post = File.ReadAllText(Posts().Except(before).Single())
         Assert.Contains("URL: http://www.feedbackhost.example/Feedback.php", post)

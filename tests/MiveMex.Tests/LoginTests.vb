@@ -50,7 +50,7 @@ Public Class LoginTests
         Dim frm As New frmsingleuser
         frm.Show()
         frm.txtuname.Text = ""
-        Drive(Sub() frm.butenter.PerformClick(), Answer("OK"))
+        Drive(Sub() frm.butenter.PerformClick(), Answer("OK", shown))
         Assert.Equal({"User Name cannot be empty,Please enter user name"}, shown)
         Assert.Empty(Application.OpenForms.OfType(Of frmmode)())
         frm.txtuname.Text = "gUEST"
@@ -129,10 +129,10 @@ Public Class LoginTests
     Public Sub MultiUserLogin_RefusesAWrongPasswordOrNoUser()
         Dim frm As New frmmultiuserlogin
         frm.Show()
-        Drive(Sub() frm.butenter.PerformClick(), Answer("OK"))
+        Drive(Sub() frm.butenter.PerformClick(), Answer("OK", shown))
         frm.cbousername.SelectedItem = "student"
         frm.txtpasswd.Text = "student2"
-        Drive(Sub() frm.butenter.PerformClick(), Answer("OK"))
+        Drive(Sub() frm.butenter.PerformClick(), Answer("OK", shown))
         Assert.Equal({"Please select the user name from dropdown list to login", "Enter correct password of a user"}, shown)
         Assert.Equal("", frm.txtpasswd.Text)
         Assert.Empty(Application.OpenForms.OfType(Of frmmode)())
@@ -146,13 +146,13 @@ Public Class LoginTests
         gblncruser = False
         Drive(Sub() frm.butcruseract.PerformClick(),
               Admin("student1"),
-              Answer("OK"),
+              Answer("OK", shown),
               Admin("admin"),
               OnForm(Of frmcreateuseracount)(Sub(c)
                                                  c.txtcandname.Text = "carol" : c.txtemailid.Text = "carol@example.com"
                                                  c.txtpasswd.Text = "carol1" : c.butcreateuseract.PerformClick()
                                              End Sub),
-              Answer("No"))
+              Answer("No", shown))
         Assert.Equal("Invalid administrator password", shown(0))
         Assert.StartsWith("User account created successfully", shown(1))
         Assert.Equal(3L, Scalar("select candid from multiuser_login where candname='carol' and emailid='carol@example.com' and passwd='carol1'"))
@@ -178,7 +178,7 @@ Public Class LoginTests
             frm.txtcandname.Text = cases(i, 0) : frm.txtemailid.Text = cases(i, 1) : frm.txtpasswd.Text = cases(i, 2)
             shown.Clear()
             Dim ok As Boolean = True
-            Drive(Sub() ok = CBool(validate.Invoke(frm, Nothing)), Answer("OK"))
+            Drive(Sub() ok = CBool(validate.Invoke(frm, Nothing)), Answer("OK", shown))
             Assert.False(ok, cases(i, 3))
             Assert.Equal({cases(i, 3)}, shown)
         Next
@@ -199,13 +199,13 @@ Public Class LoginTests
                                                   ed.dgeditremuseract.Rows(1).Cells(2).Value = "pupil@example.com"
                                                   ed.butedit.PerformClick()
                                               End Sub),
-              Answer("OK"),
+              Answer("OK", shown),
               OnForm(Of frmeditremoveuseract)(Sub(ed)
                                                   ed.dgeditremuseract.CurrentCell = ed.dgeditremuseract.Rows(2).Cells(1)
                                                   ed.dgeditremuseract.Rows(2).Selected = True
                                                   ed.butdelete.PerformClick()
                                               End Sub),
-              Answer("Yes"),
+              Answer("Yes", shown),
               OnForm(Of frmeditremoveuseract)(Sub(ed) ed.butclose.PerformClick()))
         Assert.Equal({"User account updated successfully", "Do you want to delete a row"}, shown)
         Assert.Equal("pupil@example.com", Scalar("select emailid from multiuser_login where candid=2"))
@@ -235,9 +235,9 @@ Public Class LoginTests
         ' The multi-user log-in asks first and posts nothing.
         Dim muser As New frmmultiuserlogin
         muser.Show()
-        Assert.Null(Posted("", Sub() Drive(Sub() muser.butexit.PerformClick(), Answer("No"))))
+        Assert.Null(Posted("", Sub() Drive(Sub() muser.butexit.PerformClick(), Answer("No", shown))))
         Assert.False(muser.IsDisposed)
-        Assert.Null(Posted("", Sub() Drive(Sub() muser.butexit.PerformClick(), Answer("Yes"))))
+        Assert.Null(Posted("", Sub() Drive(Sub() muser.butexit.PerformClick(), Answer("Yes", shown))))
         Assert.True(muser.IsDisposed)
     End Sub
 
@@ -248,7 +248,7 @@ Public Class LoginTests
         Dim handler As MethodInfo = app.GetType().GetMethod("MyApplication_UnhandledException", Hidden)
         Dim args As New Microsoft.VisualBasic.ApplicationServices.UnhandledExceptionEventArgs(True, New InvalidOperationException("crash test i4"))
         Dim post As String = Posted("www.errorreports.example_SendLogFile.php",
-                                    Sub() Drive(Sub() handler.Invoke(app, {app, args}), Answer("Yes"), Answer("OK")))
+                                    Sub() Drive(Sub() handler.Invoke(app, {app, args}), Answer("Yes", shown), Answer("OK", shown)))
         Assert.Equal({"An unexcpected error occured. Application will be terminated. Do you want to send report?", "Report Sent."}, shown)
         ' The WMI stand-in answers the OS version and width.
         Dim bits As String = "OS bits: " & If(Environment.Is64BitOperatingSystem, "64", "32") & "-bit"
@@ -305,54 +305,10 @@ Public Class LoginTests
         Return File.ReadAllText(added(0))
     End Function
 
-    ' Runs a job that opens dialogs; a timer hands each newly topmost form to the next step, which
-    ' acts on it (posted, so the timer is free again) and returns True, or returns False to wait.
-    Private Shared Sub Drive(ByVal job As Action, ByVal ParamArray steps() As Func(Of Form, Boolean))
-        Dim done As Integer = 0
-        Dim last As Form = Nothing
-        Dim started As DateTime = DateTime.Now
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso Not f.IsDisposed)
-                               If (DateTime.Now - started).TotalSeconds > 20 Then
-                                   ' Gives up: a message box closed this way answers Cancel.
-                                   If top IsNot Nothing AndAlso top.Modal Then top.BeginInvoke(New Action(AddressOf top.Close))
-                               ElseIf top IsNot Nothing AndAlso top IsNot last AndAlso done < steps.Length AndAlso steps(done)(top) Then
-                                   last = top
-                                   done += 1
-                               End If
-                           End Sub
-        t.Start()
-        Try
-            job()
-        Finally
-            t.Dispose()
-        End Try
-        Assert.Equal(steps.Length, done)
-    End Sub
-
-    Private Function Answer(ByVal button As String) As Func(Of Form, Boolean)
-        Return Function(f As Form)
-                   If f.GetType().Name <> "MessageBoxForm" Then Return False
-                   shown.Add(CStr(f.GetType().GetField("msgbox_text", Hidden).GetValue(f)))
-                   Dim b As Button = f.Controls.OfType(Of Button)().First(Function(c) c.Text = button)
-                   f.BeginInvoke(New Action(AddressOf b.PerformClick))
-                   Return True
-               End Function
-    End Function
-
     Private Shared Function Admin(ByVal password As String) As Func(Of Form, Boolean)
         Return OnForm(Of frmadminlogin)(Sub(a)
                                             a.txtpasswd.Text = password
                                             a.butok.PerformClick()
                                         End Sub)
-    End Function
-
-    Private Shared Function OnForm(Of T As Form)(ByVal act As Action(Of T)) As Func(Of Form, Boolean)
-        Return Function(f As Form)
-                   If Not TypeOf f Is T Then Return False
-                   f.BeginInvoke(New Action(Sub() act(CType(f, T))))
-                   Return True
-               End Function
     End Function
 End Class

@@ -26,20 +26,6 @@ Public Class ModeSetupTests
             Exec("delete from " & t)
         Next
         modcon.gblnmuser = False
-        ' The exam window loads these pictures from the program's folder. Where this run has none, blank
-        ' ones are made (in the runner's copy of that folder, which it removes afterwards); GDI+ opens
-        ' the program's "\" path literally, so under that name too. (Not My.Application.Info here: its
-        ' folder would stay the one of the assembly that first asks.)
-        Dim dir As String = Path.GetDirectoryName(GetType(frmexam).Assembly.Location)
-        For Each n In {"toggleblack.jpg", "togglewhite.jpg", "fullscreen.jpg", "normalscreen.jpg"}
-            If Not File.Exists(Path.Combine(dir, n)) Then
-                For Each p In {Path.Combine(dir, n), dir & "\" & n}
-                    Using b As New Drawing.Bitmap(2, 2)
-                        b.Save(p, Drawing.Imaging.ImageFormat.Png)
-                    End Using
-                Next
-            End If
-        Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -77,10 +63,10 @@ Public Class ModeSetupTests
         Dim clearBookmarks As Button = ClearButton(mode, "butclearbookmark")
         Dim clearIncorrect As Button = ClearButton(mode, "butclearincorques")
         Assert.True(clearBookmarks.Enabled AndAlso clearIncorrect.Enabled)
-        Answering("No", Sub() Press(clearBookmarks))
+        shown.AddRange(Answering(Sub() Press(clearBookmarks), "No"))
         Assert.Equal(1L, Scalar("select count(*) from BookMarkExam"))
-        Answering("Yes", Sub() Press(clearBookmarks))
-        Answering("Yes", Sub() Press(clearIncorrect))
+        shown.AddRange(Answering(Sub() Press(clearBookmarks), "Yes"))
+        shown.AddRange(Answering(Sub() Press(clearIncorrect), "Yes"))
         Assert.Equal({"Do you want to clear all Bookmarked Questions?", "Do you want to clear all Bookmarked Questions?",
                       "Do you want to clear all Incorrect Questions?"}, shown)
         Assert.Equal(0L, Scalar("select count(*) from BookMarkExam"))
@@ -138,10 +124,10 @@ Public Class ModeSetupTests
             mode.rdoexammode.PerformClick()
             If c.Item1 = 2 Then
                 ' The Exam Mode submenu starts the exam at once.
-                Answering("OK", Sub() mode.mnuexammode.DropDownItems(2).PerformClick())
+                shown.AddRange(Answering(Sub() mode.mnuexammode.DropDownItems(2).PerformClick()))
             Else
                 Radios(mode)(c.Item1).Checked = True
-                Answering("OK", Sub() mode.butnext.PerformClick())
+                shown.AddRange(Answering(Sub() mode.butnext.PerformClick()))
             End If
             Dim exam As frmexam = Application.OpenForms.OfType(Of frmexam)().Single()
             Assert.Equal(c.Item2, exam.Text)
@@ -161,7 +147,7 @@ Public Class ModeSetupTests
             Dim mode As frmmode = ShowMode()
             mode.rdoexammode.PerformClick()
             Radios(mode)(i).Checked = True
-            Answering("OK", Sub() mode.butnext.PerformClick())
+            shown.AddRange(Answering(Sub() mode.butnext.PerformClick()))
             Assert.False(mode.IsDisposed)
             Assert.False(modcon.gblnExamMode)
             Assert.Empty(Application.OpenForms.OfType(Of frmexam)())
@@ -190,7 +176,7 @@ Public Class ModeSetupTests
                   conf.chkreview.Checked = False
                   conf.BeginInvoke(New Action(AddressOf conf.butok.PerformClick))
                   Return True
-              End Function, Answer("OK"))
+              End Function, Answer("OK", shown))
         Assert.Equal("7/1000", loaded)
         Assert.Equal("1000", afterDefault)
         Assert.Equal({"Configuration Updated Successfully"}, shown)
@@ -256,7 +242,7 @@ Public Class ModeSetupTests
         settings.txtnoofques.Text = "2"
         settings.txtstartfrom.Text = "7"
         settings.txtexamduration.Text = "20"
-        Answering("OK", Sub() settings.butnext.PerformClick())
+        shown.AddRange(Answering(Sub() settings.butnext.PerformClick()))
         Assert.True(settings.IsDisposed)
         Assert.Equal(New List(Of Long) From {7, 8}, Column("select QId from QuestIds order by [Index]"))
         Assert.Equal(CShort(20), modcon.gintExamTime)
@@ -265,7 +251,7 @@ Public Class ModeSetupTests
         Assert.False(modcon.gblnExamMode)
         ' A bookmark set in learn mode goes to the learn-mode table.
         exam.chkbookmarkques.Checked = True
-        Answering("OK", Sub() exam.butnext.PerformClick())
+        shown.AddRange(Answering(Sub() exam.butnext.PerformClick()))
         Assert.Equal(New List(Of Long) From {7}, Column("select QId from BookMark"))
         Assert.Equal(0L, Scalar("select count(*) from BookMarkExam"))
         exam.Dispose()
@@ -273,7 +259,7 @@ Public Class ModeSetupTests
         settings = ShowSettings()
         settings.rdobookmarkques.Checked = True
         Assert.Equal("1", settings.lbltotalques.Text)
-        Answering("OK", Sub() settings.butnext.PerformClick())
+        shown.AddRange(Answering(Sub() settings.butnext.PerformClick()))
         Assert.Equal(New List(Of Long) From {7}, Column("select QId from QuestIds where Bookmarked=1"))
         Assert.Equal(1L, Scalar("select count(*) from QuestIds"))
         exam = Application.OpenForms.OfType(Of frmexam)().Single()
@@ -294,14 +280,14 @@ Public Class ModeSetupTests
     Public Sub LearnMode_RefusesWhatThePoolCannotGive()
         Dim settings As frmsettings = ShowSettings()
         settings.rdobookmarkques.Checked = True
-        Answering("OK", Sub() settings.butnext.PerformClick())
+        shown.AddRange(Answering(Sub() settings.butnext.PerformClick()))
         settings.rdoselectnoofques.Checked = True
         settings.txtnoofques.Text = "5"
         settings.txtstartfrom.Text = "11"
-        Answering("OK", Sub() settings.butnext.PerformClick())
+        shown.AddRange(Answering(Sub() settings.butnext.PerformClick()))
         settings.txtstartfrom.Text = "10"
         settings.txtexamduration.Text = "31"
-        Answering("OK", Sub() settings.butnext.PerformClick())
+        shown.AddRange(Answering(Sub() settings.butnext.PerformClick()))
         Assert.Equal({"BookMarked questions are not available", "Sufficient Questions not available",
                       "Please Specify the Time Less than or equal to 30 Minutes"}, shown)
         Assert.False(settings.IsDisposed)
@@ -339,7 +325,7 @@ Public Class ModeSetupTests
                   Return True
               End Function)
         Assert.Equal("2", settings.lbltotalques.Text)
-        Answering("OK", Sub() settings.butnext.PerformClick())
+        shown.AddRange(Answering(Sub() settings.butnext.PerformClick()))
         Assert.Equal(Column("select QId from Questions where CatInd=2 order by QId"), Column("select QId from QuestIds order by [Index]"))
         Assert.Single(Application.OpenForms.OfType(Of frmexam)())
     End Sub
@@ -392,7 +378,7 @@ Public Class ModeSetupTests
             Dim box As TextBox = ModeSetupTests.Box(conf, v.Item1)
             Dim old As String = box.Text
             box.Text = v.Item2
-            Answering("OK", Sub() conf.butok.PerformClick())
+            shown.AddRange(Answering(Sub() conf.butok.PerformClick()))
             box.Tag = box.Text
             box.Text = old
         Next
@@ -405,45 +391,4 @@ Public Class ModeSetupTests
     Private Shared Function Box(ByVal conf As frmexamconf, ByVal name As String) As TextBox
         Return CType(GetType(frmexamconf).GetProperty(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(conf), TextBox)
     End Function
-
-    Private Sub Answering(ByVal button As String, ByVal job As Action)
-        Drive(job, Answer(button))
-    End Sub
-
-    ''' <summary>Closes a message box with the named button and keeps its text.</summary>
-    Private Function Answer(ByVal button As String) As Func(Of Form, Boolean)
-        Return Function(f As Form)
-                   If f.GetType().Name <> "MessageBoxForm" Then Return False
-                   shown.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                   Dim b As Button = f.Controls.OfType(Of Button)().First(Function(c) c.Text.Replace("&", "") = button)
-                   f.BeginInvoke(New Action(AddressOf b.PerformClick))
-                   Return True
-               End Function
-    End Function
-
-    ''' <summary>
-    ''' Runs the job; while it waits on a modal window, a timer hands each new top window to the next
-    ''' step that accepts it. Any window still waiting after 20 s is closed, so a test never hangs.
-    ''' </summary>
-    Private Shared Sub Drive(ByVal job As Action, ByVal ParamArray steps() As Func(Of Form, Boolean))
-        Dim done As Integer = 0
-        Dim last As Form = Nothing
-        Dim started As DateTime = DateTime.Now
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               Dim top As Form = Application.OpenForms.Cast(Of Form)().LastOrDefault(Function(f) f.Visible AndAlso Not f.IsDisposed)
-                               If (DateTime.Now - started).TotalSeconds > 20 Then
-                                   If top IsNot Nothing AndAlso top.Modal Then top.BeginInvoke(New Action(AddressOf top.Close))
-                               ElseIf top IsNot Nothing AndAlso top IsNot last AndAlso steps.Length > 0 AndAlso steps(Math.Min(done, steps.Length - 1))(top) Then
-                                   last = top
-                                   done += 1
-                               End If
-                           End Sub
-        t.Start()
-        Try
-            job()
-        Finally
-            t.Dispose()
-        End Try
-    End Sub
 End Class

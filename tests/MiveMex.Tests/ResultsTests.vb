@@ -83,34 +83,6 @@ Public Class ResultsTests
         Return g
     End Function
 
-    ' Runs a handler, answering each message box or dialog it opens with the button named; gives their texts.
-    Private Shared Function Answering(ByVal action As Action, Optional ByVal button As String = "OK") As List(Of String)
-        Dim texts As New List(Of String)
-        Using t As New System.Windows.Forms.Timer With {.Interval = 150}
-            AddHandler t.Tick,
-                Sub()
-                    For Each f As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Modal).ToList()
-                        Dim text = f.GetType().GetField("msgbox_text", Flags)
-                        texts.Add(If(text Is Nothing, f.Text, CStr(text.GetValue(f))))
-                        Dim b = Buttons(f).FirstOrDefault(Function(x) x.Text.Replace("&", "") = button)
-                        If b Is Nothing Then f.Close() Else b.PerformClick()
-                    Next
-                End Sub
-            t.Start()
-            action()
-        End Using
-        Return texts
-    End Function
-
-    Private Shared Function Buttons(ByVal c As Control) As List(Of Button)
-        Dim l As New List(Of Button)
-        For Each x As Control In c.Controls
-            If TypeOf x Is Button Then l.Add(DirectCast(x, Button))
-            l.AddRange(Buttons(x))
-        Next
-        Return l
-    End Function
-
     ' Calls a form's handler as its control would; gives the texts of the boxes it showed (see Answering).
     Private Shared Function Click(ByVal f As Form, ByVal handler As String, Optional ByVal button As String = "OK", Optional ByVal e As EventArgs = Nothing) As List(Of String)
         Return Answering(Sub() f.GetType().GetMethod(handler, Flags).Invoke(f, {f, If(e, EventArgs.Empty)}), button)
@@ -123,21 +95,6 @@ Public Class ResultsTests
     Private Shared Function Row(ByVal r As DataGridViewRow) As String
         Return String.Join("|", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) CStr(c.Value)))
     End Function
-
-    ' Blank pictures for what frmexam loads from the program folder where this run lacks them (GDI+ opens a
-    ' "\" path as it is, so by both names).
-    Private Shared Sub Pictures()
-        Dim dir = IO.Path.GetDirectoryName(GetType(frmexam).Assembly.Location)
-        For Each n In {"toggleblack.jpg", "togglewhite.jpg", "fullscreen.jpg", "normalscreen.jpg", "correct.gif", "exhibit1.png", "testlet3.png"}
-            If Not IO.File.Exists(dir & "/" & n) Then
-                For Each p In {dir & "/" & n, dir & "\" & n}
-                    Using b As New Drawing.Bitmap(8, 8)
-                        b.Save(p, Drawing.Imaging.ImageFormat.Png)
-                    End Using
-                Next
-            End If
-        Next
-    End Sub
 
     ' By hand: credit 1 + 0 + 0.5 + 1 + 1 + 1 + 0 = 4.5, kept as 4 in exam mode's Short: 1000 / 7 x 4 = 571 and
     ' 4 / 7 = 57 %, under the pass mark of 70 % of 1000. Categories in CatInd order: 1 = Q1, Q2, Q6: 2 of 3 = 67 %;
@@ -184,7 +141,6 @@ Public Class ResultsTests
     <Fact>
     Public Sub SavedResults_ReopensIntoTheGradeScreenAndReviewsTheAnswers()
         Thread.CurrentThread.CurrentCulture = New CultureInfo("en-GB")
-        Pictures()
         Dim g = Sitting()
         Dim time = g.lbltime.Text
         Click(g, "butsaveres_Click")
@@ -238,7 +194,6 @@ Public Class ResultsTests
 
     <Fact>
     Public Sub ReviewIncorrect_ShowsTheIncorrectQuestionsReadOnlyWithExplanation()
-        Pictures()
         Dim g = Sitting()
         Assert.Empty(Click(g, "butrevincorques_Click"))
         Assert.False(g.IsHandleCreated)

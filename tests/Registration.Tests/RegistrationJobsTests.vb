@@ -47,7 +47,7 @@ Public Class RegistrationJobsTests
         Dim frm As New frmReg
         frm.Show()
         Using Watchdog()
-            Assert.Equal({"Launching the demo version"}, Boxes(AddressOf frm.cmdNext.PerformClick))
+            Assert.Equal({"Launching the demo version"}, Answering(AddressOf frm.cmdNext.PerformClick))
         End Using
         Assert.True(frm.Visible)
         Assert.Equal("", If(File.Exists(log), File.ReadAllText(log).Substring(before), ""))
@@ -58,7 +58,7 @@ Public Class RegistrationJobsTests
         File.WriteAllText(PassFile, "")
         Dim frm As New frmReg
         frm.Show()
-        Assert.Equal({"Key file error.Please contact support for assistance"}, Boxes(Sub() frm.optFull.Checked = True))
+        Assert.Equal({"Key file error.Please contact support for assistance"}, Answering(Sub() frm.optFull.Checked = True))
         Assert.True(frm.optDemo.Checked)
     End Sub
 
@@ -66,7 +66,7 @@ Public Class RegistrationJobsTests
     Public Sub ActivationKey_ShowsTheProductId_MovesOnAfter8_RefusesEmptyBoxAndTypedKey()
         Dim frm As New frmReg
         frm.Show()
-        Assert.Equal({"please enter the activation key"}, Boxes(Sub() frm.optFull.Checked = True))
+        Assert.Equal({"please enter the activation key"}, Answering(Sub() frm.optFull.Checked = True))
         ' Product code, drive serial, last four characters of the disk serial.
         Assert.Matches("^CCNA125-0001[0-9]+\S{4}$", frm.txtProduct.Text)
         Assert.Equal("Submit", frm.cmdNext.Text)
@@ -74,10 +74,10 @@ Public Class RegistrationJobsTests
         Assert.True(frm.TextBox2.Focused)
         frm.TextBox2.Text = "EFGH5678"
         frm.TextBox3.Text = "IJKL9012"
-        Assert.Equal({"Please enter the Activation Key"}, Boxes(AddressOf frm.cmdNext.PerformClick))
+        Assert.Equal({"Please enter the Activation Key"}, Answering(AddressOf frm.cmdNext.PerformClick))
         frm.TextBox4.Text = "MNOP3456"
         Assert.True(frm.cmdNext.Focused)
-        Assert.Equal({"Please check the Activation Key"}, Boxes(AddressOf frm.cmdNext.PerformClick))
+        Assert.Equal({"Please check the Activation Key"}, Answering(AddressOf frm.cmdNext.PerformClick))
         Assert.False(File.Exists(PassFile))
     End Sub
 
@@ -86,7 +86,7 @@ Public Class RegistrationJobsTests
         Dim email As frmEmail = RequestOnline()
         Assert.False(Program.Forms.frmReg.Visible)
         Assert.Equal(Program.Forms.frmReg.GetProdID(), email.WebBrowser1.Document.GetElementById("productid").GetAttribute("value"))
-        Assert.Equal({"Please request for the activation key first using above form"}, Boxes(AddressOf email.cmdActFullVer.PerformClick))
+        Assert.Equal({"Please request for the activation key first using above form"}, Answering(AddressOf email.cmdActFullVer.PerformClick))
         Assert.False(File.Exists(PassFile))
     End Sub
 
@@ -95,14 +95,14 @@ Public Class RegistrationJobsTests
         Dim email As frmEmail = RequestOnline()
         Dim page As List(Of TextBox) = email.WebBrowser1.pnlFields.Controls.OfType(Of TextBox)().ToList()
         page(1).Text = "aaaa"
-        Assert.Equal({"All characters in Order Reference Number cannot be same"}, Boxes(AddressOf email.cmdPrintToFile.PerformClick))
+        Assert.Equal({"All characters in Order Reference Number cannot be same"}, Answering(AddressOf email.cmdPrintToFile.PerformClick))
         page(1).Text = "ORD-1234"
         page(2).Text = "user@examplecom"
-        Assert.Equal({"Please check the email id"}, Boxes(AddressOf email.cmdPrintToFile.PerformClick))
+        Assert.Equal({"Please check the email id"}, Answering(AddressOf email.cmdPrintToFile.PerformClick))
         page(2).Text = "user@example.com"
         File.Delete(ProductCode)
         Dim notepad As String = FakeProgram("notepad")
-        Assert.StartsWith("Details written to file", Boxes(AddressOf email.cmdPrintToFile.PerformClick, "Yes").Single())
+        Assert.StartsWith("Details written to file", Answering(AddressOf email.cmdPrintToFile.PerformClick, "Yes").Single())
         Dim text As String = File.ReadAllText(ProductCode)
         Assert.Contains("E-mail ID:user@example.com" & vbCrLf & "Order Reference Number:ORD-1234" & vbCrLf & "Product ID:" & page(0).Text & vbCrLf, text)
         ' Country and language come from kernel32 (its stand-in answers from this machine's locale).
@@ -126,11 +126,11 @@ Public Class RegistrationJobsTests
                                    New String() {"ORD-77", "user@@example.com", "Please check the E-mail id"}}
             print.TextBox1.Text = c(0)
             print.TextBox2.Text = c(1)
-            Assert.Equal({c(2)}, Boxes(AddressOf print.cmdPrintFile.PerformClick))
+            Assert.Equal({c(2)}, Answering(AddressOf print.cmdPrintFile.PerformClick))
         Next
         print.TextBox2.Text = "buyer@example.org"
         File.Delete(ProductCode)
-        Assert.StartsWith("Details written to file", Boxes(AddressOf print.cmdPrintFile.PerformClick, "No").Single())
+        Assert.StartsWith("Details written to file", Answering(AddressOf print.cmdPrintFile.PerformClick, "No").Single())
         Assert.Contains("E-mail ID:buyer@example.org" & vbCrLf & "Order Reference Number:ORD-77" & vbCrLf & "Product ID:" & print.lblPid.Text & vbCrLf, File.ReadAllText(ProductCode))
     End Sub
 
@@ -139,10 +139,10 @@ Public Class RegistrationJobsTests
         Dim frm As New frmReg
         frm.Show()
         Dim explorer As String = FakeProgram("explorer.exe")
-        Assert.StartsWith("You will be now directed", Boxes(Sub() frm.optPurchase.Checked = True, "Yes").Single())
+        Assert.StartsWith("You will be now directed", Answering(Sub() frm.optPurchase.Checked = True, "Yes").Single())
         Assert.Equal("http://www.calsato.com/cisco/ccna/exam-details.htm", ArgsOf(explorer))
         frm.optDemo.Checked = True
-        Boxes(Sub() frm.optPurchase.Checked = True, "No")
+        Answering(Sub() frm.optPurchase.Checked = True, "No")
         Assert.True(frm.optDemo.Checked)
     End Sub
 
@@ -179,34 +179,9 @@ Public Class RegistrationJobsTests
     ' Opens the online request form the way the main window's button does (the key download is refused).
     Private Shared Function RequestOnline() As frmEmail
         Program.Forms.frmReg.Show()
-        Assert.Empty(Boxes(AddressOf Program.Forms.frmReg.cmdActivate.PerformClick))
+        Assert.Empty(Answering(AddressOf Program.Forms.frmReg.cmdActivate.PerformClick))
         Assert.True(Program.Forms.frmEmail.Visible)
         Return Program.Forms.frmEmail
-    End Function
-
-    ' Runs a job; a timer reads each message box it shows and presses the next of the answers ("OK"
-    ' when they run out). Returns the boxes' texts in order.
-    Private Shared Function Boxes(ByVal job As Action, ByVal ParamArray answers() As String) As List(Of String)
-        Dim texts As New List(Of String)
-        Dim t As New Timer With {.Interval = 100}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms
-                                   If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible AndAlso f.Tag Is Nothing Then
-                                       f.Tag = "answered"
-                                       texts.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
-                                       Dim answer As String = If(texts.Count <= answers.Length, answers(texts.Count - 1), "OK")
-                                       f.BeginInvoke(New Action(AddressOf f.Controls.OfType(Of Button)().First(Function(b) b.Text = answer).PerformClick))
-                                       Exit For
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Try
-            job()
-        Finally
-            t.Dispose()
-        End Try
-        Return texts
     End Function
 
     ' Puts a program of this name first on PATH; it writes its arguments to the file whose path is
