@@ -110,9 +110,6 @@ Public Class DragDropTests
     Public Sub DT1_DropSaveShowAgainAndReset()
         modcon.gintqid = 6
         modcon.gintfontsize = 10
-        ' The question's image, as install-data.sh puts it in the program folder.
-        IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../001_MiveMex/data/dt1topology6.png"),
-                     IO.Path.Combine(MiveMex.My.MyProject.Application.Info.DirectoryPath, "dt1topology6.png"), True)
         Using f = Shown(New frmDragandDropImage, "frmDragandDropImage_Load")
             Run(f, "frmDragandDropImage_Load", f, EventArgs.Empty)
             Assert.NotNull(f.PicboxQuestion.Image)
