@@ -34,8 +34,9 @@ build() {
 
 webserver() {
     if ! (exec 3<>/dev/tcp/127.0.0.1/$port) 2>/dev/null; then
-        mono stubs/webserver/bin/Debug/net48/webserver.exe $port stubs/webserver/posts > stubs/webserver/webserver.log 2>&1 &
+        mono stubs/webserver/bin/Debug/net48/webserver.exe $port "$here/stubs/webserver/posts" > stubs/webserver/webserver.log 2>&1 &
         echo $! > stubs/webserver/webserver.pid
+        started_webserver=$!
         sleep 1
     fi
 }
@@ -57,6 +58,8 @@ case "${1:-build}" in
     test)
         build
         webserver
+        # The web server this run started stops with it.
+        trap '[ -z "${started_webserver:-}" ] || kill "$started_webserver" 2>/dev/null || true' EXIT
         printer || echo "run.sh: no PDF printer; the print test will fail" >&2
         log=$(mktemp)
         status=0
