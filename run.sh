@@ -7,6 +7,7 @@
 #   bash run.sh registration   build, then start the Registration program
 # The programs run with MONO_IOMAP=all (backslash paths), stubs/bin on PATH (notepad, explorer.exe),
 # the stand-in web server as http_proxy, xchm as Mono's help viewer, and CUPS's PDF printer as the default.
+# http_proxy is set only once everything is built: a NuGet restore must not go through the stand-in.
 set -euo pipefail
 here=$(cd "$(dirname "$0")" && pwd)
 cd "$here"
@@ -14,7 +15,6 @@ exam_out=$here/001_MiveMex/src/bin/Debug/net48
 reg_out=$here/003_Registration/src/bin/Debug/net48
 export MONO_IOMAP=all MONO_HELP_VIEWER=xchm PATH="$here/stubs/bin:$PATH"
 port=${WEB_PORT:-8089}
-export http_proxy=http://127.0.0.1:$port
 
 build() {
     dotnet build -nologo -v q 001_MiveMex/src/MiveMex.vbproj
@@ -39,6 +39,7 @@ webserver() {
         started_webserver=$!
         sleep 1
     fi
+    export http_proxy=http://127.0.0.1:$port
 }
 
 # Printing goes through CUPS: when it is installed, start cupsd and make Debian's cups-pdf printer (a PDF
@@ -57,6 +58,9 @@ case "${1:-build}" in
     build) build ;;
     test)
         build
+        for t in MiveMex Registration; do
+            dotnet build -nologo -v q "tests/$t.Tests/$t.Tests.vbproj"
+        done
         webserver
         # The web server this run started stops with it.
         trap '[ -z "${started_webserver:-}" ] || kill "$started_webserver" 2>/dev/null || true' EXIT
@@ -64,7 +68,7 @@ case "${1:-build}" in
         log=$(mktemp)
         status=0
         for t in MiveMex Registration; do
-            dotnet test -nologo "tests/$t.Tests/$t.Tests.vbproj" 2>&1 | tee -a "$log" || status=1
+            dotnet test -nologo --no-build "tests/$t.Tests/$t.Tests.vbproj" 2>&1 | tee -a "$log" || status=1
         done
         sed -n 's/.*Failed: *\([0-9]*\), Passed: *\([0-9]*\).*/\1 \2/p' "$log" |
             awk '{f+=$1; p+=$2} END {printf "tests: %d passed, %d failed\n", p, f}'
