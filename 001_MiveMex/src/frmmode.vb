@@ -880,8 +880,14 @@ Public Class frmmode
     End Sub
 
     Private Sub mnulogout_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnulogout.Click
-        Dim frmsingleuser As New frmsingleuser
-        frmsingleuser.Show()
+        ' Back to the log-in window of the mode in use, as frmmain opens it at start-up.
+        If gblnmuser Then
+            Dim frmmuser As New frmmultiuserlogin
+            frmmuser.Show()
+        Else
+            Dim frmsingleuser As New frmsingleuser
+            frmsingleuser.Show()
+        End If
         Me.Dispose()
     End Sub
 

@@ -11,6 +11,8 @@ Public Class frmmultiuserlogin
 
     Private Sub frmmultiuserlogin_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         getconn()
+        ' The exit paths post StrPid to the registration server, as in single-user mode.
+        StrPid = Trim(frmsingleuser.GetProdID())
 
 
         stredcr = ""

@@ -214,12 +214,22 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub Logout_ReturnsFromTheModeScreenToTheLogin()
+    Public Sub Logout_ReturnsFromTheModeScreenToTheLoginOfTheModeInUse()
         Dim mode As New frmmode
         mode.Show()
         mode.mnulogout.PerformClick()
         Assert.True(mode.IsDisposed)
         Assert.True(Application.OpenForms.OfType(Of frmsingleuser)().Single().Visible)
+        gblnmuser = True
+        Try
+            mode = New frmmode
+            mode.Show()
+            mode.mnulogout.PerformClick()
+            Assert.True(mode.IsDisposed)
+            Assert.True(Application.OpenForms.OfType(Of frmmultiuserlogin)().Single().Visible)
+        Finally
+            gblnmuser = False
+        End Try
     End Sub
 
     <Fact>
@@ -232,13 +242,17 @@ Public Class LoginTests
         Dim mode As New frmmode
         mode.Show()
         Assert.Contains(body, Posted("www.registration.example_myphp.php", Sub() mode.mnuext.PerformClick()).Replace(vbCr, ""))
-        ' The multi-user log-in asks first and posts nothing.
+        ' The multi-user log-in asks first and posts nothing. It sets the product ID that the mode screen's exit posts.
+        modcon.StrPid = ""
         Dim muser As New frmmultiuserlogin
         muser.Show()
         Assert.Null(Posted("", Sub() Drive(Sub() muser.butexit.PerformClick(), Answer("No", shown))))
         Assert.False(muser.IsDisposed)
         Assert.Null(Posted("", Sub() Drive(Sub() muser.butexit.PerformClick(), Answer("Yes", shown))))
         Assert.True(muser.IsDisposed)
+        mode = New frmmode
+        mode.Show()
+        Assert.Contains(body, Posted("www.registration.example_myphp.php", Sub() mode.mnuext.PerformClick()).Replace(vbCr, ""))
     End Sub
 
     <Fact>
