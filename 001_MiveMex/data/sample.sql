@@ -19,11 +19,11 @@ INSERT INTO multiuser_login (candid, candname, emailid, passwd, rempasswd) VALUE
 INSERT INTO AdminConfig ("Index", ExamName, Etype, NofQues, PassPercentage, MaxScore, MaxTime, LearnMode, ExamMode,
   SimulatorMode, BeginScore, IntScore, ExpScore, Previous, Review, Exams, ExamNum, BookmarkDef, Pausetimerdef,
   TrailVersionQuests)
-  VALUES (1, 'CCNA Routing and Switching', 'CCNA', 7, 70, 1000, 30, 1, 1, 1, 40, 60, 80, 1, 1, 2, '200-125', 1, 1, 14);
+  VALUES (1, 'CCNA Routing and Switching-200-125', 'CCNA', 7, 70, 1000, 30, 1, 1, 1, 40, 60, 80, 1, 1, 2, '200-125', 1, 1, 14);
 INSERT INTO AdminDef ("Index", ExamNameDef, EtypeDef, NofQuesDef, PassPercentageDef, MaxScoreDef, MaxTimeDef,
   LearnModeDef, ExamModeDef, SimulatorModeDef, BeginScoreDef, IntScoreDef, ExpScoreDef, PreviousDef, ReviewDef,
   ExamsDef, ExamNum, BookmarkDef, Pausetimerdef)
-  VALUES (1, 'CCNA Routing and Switching', 'CCNA', 7, 70, 1000, 30, 1, 1, 1, 40, 60, 80, 1, 1, 2, '200-125', 1, 1);
+  VALUES (1, 'CCNA Routing and Switching-200-125', 'CCNA', 7, 70, 1000, 30, 1, 1, 1, 40, 60, 80, 1, 1, 2, '200-125', 1, 1);
 INSERT INTO user_font (FontSize) VALUES (10);
 
 INSERT INTO Categories ("Index", CatName) VALUES

@@ -398,6 +398,8 @@ Partial Public Class frmexam
 
         Call remove_controls(strQuestType)
         Call procto_dispquesandansoption(intquesid)
+        Call disp_bookmarkedques()
+        Call fetch_usernotes()
     End Sub
     Private Sub cleartestsimansoption_controls()
         Dim intcntr As Integer
@@ -465,6 +467,8 @@ Partial Public Class frmexam
 
         Call remove_controls(strQuestType)
         Call procto_dispquesandansoption(intquesid)
+        Call disp_bookmarkedques()
+        Call fetch_usernotes()
         ' Only this review path reapplies screen colour and display mode.
         Call disp_screencoloranddisplaymode()
     End Sub

@@ -625,7 +625,7 @@ Public Class frmreview
     Private Sub show_bookmarkquesincolor(ByVal shqqid As Int16)
         Dim tmpcmd As OleDbCommand
         Dim tmpread As OleDbDataReader
-        tmpcmd = New OleDbCommand("SELECT count(*) FROM BookMarkExam where QId = " & shqqid, con)
+        tmpcmd = New OleDbCommand("SELECT count(*) FROM " & IIf(gblnExamMode, "BookMarkExam", "BookMark") & " where QId = " & shqqid, con)
         tmpread = tmpcmd.ExecuteReader
         tmpread.Read()
         If tmpread.Item(0) = 1 Then

@@ -36,6 +36,7 @@ Partial Class frmsimlet1
         Me.lblsubques = New System.Windows.Forms.Label
         Me.panelnav = New System.Windows.Forms.Panel
         Me.butshowans = New System.Windows.Forms.Button
+        Me.butexpln = New System.Windows.Forms.Button
         Me.butclose = New System.Windows.Forms.Button
         Me.TableLayoutPanel1.SuspendLayout()
         Me.panelqid.SuspendLayout()
@@ -195,6 +196,7 @@ Partial Class frmsimlet1
         '
         Me.panelnav.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.panelnav.Controls.Add(Me.butshowans)
+        Me.panelnav.Controls.Add(Me.butexpln)
         Me.panelnav.Controls.Add(Me.butclose)
         Me.panelnav.Dock = System.Windows.Forms.DockStyle.Fill
         Me.panelnav.Location = New System.Drawing.Point(3, 409)
@@ -212,6 +214,17 @@ Partial Class frmsimlet1
         Me.butshowans.TabIndex = 0
         Me.butshowans.Text = "&Show Answer"
         Me.butshowans.UseVisualStyleBackColor = False
+        '
+        'butexpln
+        '
+        Me.butexpln.BackColor = System.Drawing.SystemColors.Control
+        Me.butexpln.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.butexpln.Location = New System.Drawing.Point(130, 8)
+        Me.butexpln.Name = "butexpln"
+        Me.butexpln.Size = New System.Drawing.Size(94, 29)
+        Me.butexpln.TabIndex = 2
+        Me.butexpln.Text = "&Flash Card"
+        Me.butexpln.UseVisualStyleBackColor = False
         '
         'butclose
         '
@@ -263,5 +276,6 @@ Partial Class frmsimlet1
     Friend WithEvents lblsubques As System.Windows.Forms.Label
     Friend WithEvents panelnav As System.Windows.Forms.Panel
     Friend WithEvents butshowans As System.Windows.Forms.Button
+    Friend WithEvents butexpln As System.Windows.Forms.Button
     Friend WithEvents butclose As System.Windows.Forms.Button
 End Class

@@ -54,11 +54,13 @@ Public Class frmsimlet1
         Dim dr As OleDbDataReader
         Dim intnoofqus As Integer = 0
 
-        cmd = New OleDbCommand("select QName from Questions where QId=?", con)
+        cmd = New OleDbCommand("select QName,Expln from Questions where QId=?", con)
         cmd.Parameters.AddWithValue("?", gintqid)
         dr = cmd.ExecuteReader
         If dr.Read() Then
             If Not IsDBNull(dr(0)) Then lblsimletques.Text = dr(0)
+            ' As frmsimulator's fetch_explanation: the Flash Card is for learn mode, when there is an explanation.
+            butexpln.Visible = (gblnExamMode = False And dr(1) <> "NA")
         End If
         dr.Close()
 
@@ -289,6 +291,11 @@ Public Class frmsimlet1
         cmd.Parameters.AddWithValue("?", gintqid)
         cmd.Parameters.AddWithValue("?", mintsubqid)
         cmd.ExecuteNonQuery()
+    End Sub
+
+    Private Sub butexpln_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butexpln.Click
+        Dim simletflash As New frmsimletflashcard
+        simletflash.ShowDialog()
     End Sub
 
     Private Sub butshowans_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butshowans.Click

@@ -19,12 +19,13 @@ Public Class ExamWindowTests
         For Each f In Application.OpenForms.Cast(Of Form)().ToList()
             f.Dispose()
         Next
-        For Each t In {"AnsSelected", "User_Notes", "BookMarkExam", "incorrectques", "incorrectquesexam", "QuestIds", "AnsIds"}
+        For Each t In {"AnsSelected", "User_Notes", "BookMarkExam", "BookMark", "incorrectques", "incorrectquesexam", "QuestIds", "AnsIds"}
             Exec("delete from " & t)
         Next
         Exec("update Testlet_ScAns set AnsSel=0")
         Exec("update Testlet_ScsubQus set score=0")
         modcon.gstrfontcolor = "" : modcon.gstrscreenmode = ""
+        modcon.gblnrevbookmarkques = False : modcon.gblnrevunans = False : modcon.gblnrevincorrectques = False
     End Sub
 
     ''' <summary>Queues the first questions and shows the exam window: exam mode as frmmode does (Exam1), learn
@@ -35,7 +36,7 @@ Public Class ExamWindowTests
         Exec("delete from AnsIds")
         modcon.gblnExamMode = examMode
         modcon.gblnResOpen = False : modcon.gblnrevbutclk = False
-        modcon.gstrExamName = "CCNA Routing and Switching Practice Tests"
+        modcon.gstrExamName = "CCNA Routing and Switching-200-125 Practice Tests"
         modcon.gintExTotQues = count : modcon.gintDerMaxScore = count : modcon.gintExamTime = minutes
         modcon.FetchQuest(If(examMode, "Questions", "DemoQuest"), count, False, randomAnswers, 1)
         Dim f As frmexam = MiveMex.My.MyProject.Forms.frmexam
@@ -235,6 +236,44 @@ Public Class ExamWindowTests
     End Sub
 
     <Fact>
+    Public Sub Review_RetakesOfUnansweredOrIncorrectShowTheQuestionsOwnBookmark()
+        ' Learn mode, which offers both retakes. QId 1 is answered wrongly, 3 bookmarked, and each
+        ' retake's first question (2, then 1) is shown with its own bookmark state.
+        Dim f = Sit(False, 3)
+        Pick(modcon.rdomcsa, 3)
+        f.butnext.PerformClick()
+        f.butnext.PerformClick()
+        f.chkbookmarkques.Checked = True
+        For Each retake In {"Unanswered Questions only", "Incorrect Questions only"}
+            Drive(Sub() f.butreview.PerformClick(), OnForm(Of frmreview)(
+                  Sub(r)
+                      r.cboretake.SelectedItem = retake
+                      Run(r.cboretake, "OnDropDownClosed", EventArgs.Empty)
+                  End Sub))
+            Assert.False(f.chkbookmarkques.Checked, retake)
+            f.chkbookmarkques.Checked = True
+        Next
+        Assert.Equal("1", f.lblqid.Text)
+        Assert.Equal({2L, 3L}, Column("select QId from BookMark order by QId"))
+    End Sub
+
+    <Fact>
+    Public Sub Review_InLearnModeColoursTheLearnModeBookmarks()
+        Exec("insert into BookMarkExam (QId) values (2)")
+        Dim f = Sit(False, 3)
+        f.chkbookmarkques.Checked = True
+        Dim marked As New List(Of Integer)
+        Drive(Sub() f.butreview.PerformClick(), OnForm(Of frmreview)(
+              Sub(r)
+                  For Each row As DataGridViewRow In r.datagrdreview.Rows
+                      If row.DefaultCellStyle.BackColor = Color.MistyRose Then marked.Add(row.Index)
+                  Next
+                  r.Close()
+              End Sub))
+        Assert.Equal({0}, marked)
+    End Sub
+
+    <Fact>
     Public Sub Clock_CountsDownPausesCopiesIntoTheOpenWindowAndEndsAtZero()
         Dim f = Sit(True, 3, minutes:=1)
         Assert.Equal("00:00:59", f.lbltime.Text)
@@ -340,7 +379,7 @@ Public Class ExamWindowTests
         Dim post = File.ReadAllText(Posts().Except(before).Single())
         Assert.Contains("URL: http://www.feedbackhost.example/Feedback.php", post)
         Assert.Contains("from: student@example.com", post)
-        Assert.Contains("sub: SE - CCNA Routing and Switching : 1", post)
+        Assert.Contains("sub: SE - CCNA Routing and Switching-200-125 : 1", post)
         Assert.Contains("body: Option B is unclear", post)
     End Sub
 

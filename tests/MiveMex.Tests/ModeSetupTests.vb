@@ -51,7 +51,7 @@ Public Class ModeSetupTests
         Exec("insert into BookMarkExam (QId) values (3)")
         Exec("insert into incorrectquesexam (QId) values (4)")
         Dim mode As frmmode = ShowMode()
-        Assert.Equal("CCNA Routing and Switching Practice Tests", mode.grpmode.Text)
+        Assert.Equal("CCNA Routing and Switching-200-125 Practice Tests", mode.grpmode.Text)
         Assert.Equal({"Exam1", "Exam2", "Final Exam", "Bookmarked Questions only", "Incorrect Questions only"}, Radios(mode).Select(Function(r) r.Text))
         Assert.Equal({"Exam1", "Exam2", "Final Exam", "Bookmarked Questions only", "Incorrect questions only"},
                      mode.mnuexammode.DropDownItems.Cast(Of ToolStripItem)().Select(Function(m) m.Text))

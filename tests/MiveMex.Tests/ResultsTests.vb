@@ -75,7 +75,7 @@ Public Class ResultsTests
         End If
         gblnExamMode = True : gblnmuser = muser : gstrsuser = "student" : gstrmuser = "student"
         gstremailid = "student@example.com"
-        gstrExamName = "CCNA Routing and Switching Practice Tests" : gstrexamcode = "200-125"
+        gstrExamName = "CCNA Routing and Switching-200-125 Practice Tests" : gstrexamcode = "200-125"
         gintDerMaxScore = 7 : gintExamTime = 30
         gstrExamDate = DateTime.Now.ToString("d MMM yyyy") : gstrExamTime = TimeOfDay
         Dim g As New frmgrade
@@ -107,7 +107,7 @@ Public Class ResultsTests
         Assert.Equal({"Score Obtained :571", "Pass Score :700", "Max Score :1000", "Fail", "student", "200-125"},
                      {g.lblscoreobt.Text, g.lblpassscore.Text, g.lblmaxscore.Text, g.lblresult.Text, g.lblcname.Text, g.lblexamcode.Text})
         ' The title is the exam name up to its first hyphen plus " Practice Tests".
-        Assert.Equal("CCNA Routing and Switching Practice Tests Practice Tests", g.lblexamtitle.Text)
+        Assert.Equal("CCNA Routing and Switching Practice Tests", g.lblexamtitle.Text)
         Assert.Equal(DateTime.Now.ToString("d MMM yyyy"), g.lbldate.Text)
         Assert.Matches("^[01]\d:[0-5]\d:[0-5]\d$", g.lbltime.Text)
         Assert.Equal({2L, 3L, 7L}, Column("select QId from QuestIds where Incorrect = 1 order by QId"))

@@ -170,7 +170,7 @@ Public Class SimulationTests
         modcon.gintqid = 11
         Dim f As frmsimlet1 = MiveMex.My.MyProject.Forms.frmsimlet1
         Modal(f, Sub()
-                     Assert.False(f.butshowans.Visible)   ' exam mode
+                     Assert.False(f.butshowans.Visible Or f.butexpln.Visible)   ' exam mode
                      Opt(Of RadioButton)(f, 0).Checked = True
                      f.panelsubques.Controls.OfType(Of Button)().Last().PerformClick()
                      Opt(Of CheckBox)(f, 0).Checked = True
@@ -192,6 +192,22 @@ Public Class SimulationTests
                      f.butclose_Click(Nothing, EventArgs.Empty)
                  End Sub)
         Assert.Equal(New List(Of Long) From {1, 0, 0, 0, 1, 2, 3, 0}, Column("select AnsSel from Simlet_Ans where Qid=11 order by SubQid, AnsId"))
+    End Sub
+
+    <Fact>
+    Public Sub Simlet_FlashCardInLearnModeShowsTheQuestionsExplanation()
+        modcon.gintqid = 11
+        modcon.gblnExamMode = False
+        Dim f As frmsimlet1 = MiveMex.My.MyProject.Forms.frmsimlet1
+        Dim expln As String = Nothing
+        Modal(f, Sub()
+                     Drive(Sub() f.butexpln.PerformClick(), OnForm(Of frmsimletflashcard)(Sub(c)
+                                                                                            expln = c.txtexpln.Text
+                                                                                            c.butclose.PerformClick()
+                                                                                        End Sub))
+                     f.butclose_Click(Nothing, EventArgs.Empty)
+                 End Sub)
+        Assert.Equal(Scalar("select Expln from Questions where QId=11"), expln)
     End Sub
 
     <Fact>
