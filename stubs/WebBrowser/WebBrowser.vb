@@ -7,6 +7,8 @@
 '   SelectionBackColor, so the highlights are painted over the text, see WebBrowserText.
 ' - ExecCommand("Unselect", ..) clears the selection.
 ' - GetAttribute("value") and OuterHtml give the values typed into the TextBoxes.
+' - A submit input is a Button: it posts the named fields of its form (form-encoded, through the default proxy) to
+'   the form's action and shows the reply as the new page, whose Url is the action.
 ' - Navigate loads at once, then raises DocumentCompleted, so Document is set when Navigate returns.
 ' - A right or left mouse click on the text raises Document.Click.
 ' Only the members the program calls are here.
@@ -110,8 +112,12 @@ Namespace Global.System.Windows.Forms
                 url = New Uri(Path.GetFullPath(fileName))
             End If
             mPath = urlString
+            ShowPage(If(File.Exists(fileName), File.ReadAllText(fileName), ""), url)
+        End Sub
+
+        Friend Sub ShowPage(ByVal html As String, ByVal url As Uri)
             pnlFields.Controls.Clear()
-            mDocument = New HtmlDocument(Me, If(File.Exists(fileName), File.ReadAllText(fileName), ""), url)
+            mDocument = New HtmlDocument(Me, html, url)
             RaiseEvent DocumentCompleted(Me, New WebBrowserDocumentCompletedEventArgs(url))
         End Sub
 
@@ -306,6 +312,13 @@ Namespace Global.System.Windows.Forms
             Dim type As String = ""
             attrs.TryGetValue("type", type)
             type = If(type, "text").ToLowerInvariant()
+            If type = "submit" Then
+                Dim k As Integer = mBoxes.Count, caption As String = ""
+                Dim b As New Button With {.Text = If(attrs.TryGetValue("value", caption), caption, "Submit"), .AutoSize = True}
+                AddHandler b.Click, Sub() Submit(k)
+                mBrowser.pnlFields.Controls.Add(New Label)
+                mBrowser.pnlFields.Controls.Add(b)
+            End If
             If type = "hidden" OrElse type = "submit" OrElse type = "button" OrElse type = "reset" OrElse type = "image" Then
                 mBoxes.Add(Nothing)
                 Return
@@ -323,6 +336,35 @@ Namespace Global.System.Windows.Forms
             mBrowser.pnlFields.Controls.Add(New Label With {.Text = label, .AutoSize = True, .Anchor = AnchorStyles.Left})
             mBrowser.pnlFields.Controls.Add(box)
             mBoxes.Add(box)
+        End Sub
+
+        ''' <summary>Posts the named inputs of the form that holds input k to the form's action and shows the reply.</summary>
+        Private Sub Submit(ByVal k As Integer)
+            Dim formAt As Integer = mHtml.LastIndexOf("<form", mInputAt(k), StringComparison.OrdinalIgnoreCase)
+            Dim formEnd As Integer = mHtml.IndexOf("</form", mInputAt(k), StringComparison.OrdinalIgnoreCase)
+            If formEnd < 0 Then formEnd = mHtml.Length
+            Dim fields As New Specialized.NameValueCollection
+            For j As Integer = 0 To mInputAt.Count - 1
+                If mInputAt(j) < formAt OrElse mInputAt(j) > formEnd Then Continue For
+                Dim attrs As Dictionary(Of String, String) = Attributes(mHtml.Substring(mInputAt(j) + 6, mInputLen(j) - 7))
+                Dim name As String = "", type As String = "", value As String = ""
+                attrs.TryGetValue("type", type)
+                If Not attrs.TryGetValue("name", name) OrElse " submit button reset image ".Contains(" " & If(type, "").ToLowerInvariant() & " ") Then Continue For
+                attrs.TryGetValue("value", value)
+                fields.Add(name, If(mBoxes(j) Is Nothing, value, mBoxes(j).Text))
+            Next
+            Dim action As String = ""
+            Attributes(TagRx.Match(mHtml, formAt).Groups(3).Value).TryGetValue("action", action)
+            Dim url As New Uri(mUrl, If(action, ""))
+            Dim reply As String
+            Using client As New WebClient
+                Try
+                    reply = Encoding.UTF8.GetString(client.UploadValues(url, "POST", fields))
+                Catch ex As WebException
+                    reply = ex.Message
+                End Try
+            End Using
+            mBrowser.ShowPage(reply, url)
         End Sub
 
         ''' <summary>The page's HTML with the values typed into its inputs.</summary>

@@ -91,6 +91,23 @@ Public Class RegistrationJobsTests
     End Sub
 
     <Fact>
+    Public Sub RequestOnline_SubmitPostsTheForm_AndShowsTheReply_ThenPrintToFileAsksForTheForm()
+        Dim email As frmEmail = RequestOnline()
+        Dim page As List(Of TextBox) = email.WebBrowser1.pnlFields.Controls.OfType(Of TextBox)().ToList()
+        Dim pid As String = page(0).Text
+        page(1).Text = "ORD-1234"
+        page(2).Text = "user@example.com"
+        Dim posts As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/webserver/posts")
+        Dim before As String() = Directory.GetFiles(posts)
+        email.WebBrowser1.pnlFields.Controls.OfType(Of Button)().Single().PerformClick()
+        Dim post As String = File.ReadAllText(Directory.GetFiles(posts).Except(before).Single())
+        Assert.Contains("Method: POST" & vbLf & "URL: http://www.dalnofen.com/submit3.php", post)
+        Assert.Contains("  productid: " & pid & vbLf & "  Orderid: ORD-1234" & vbLf & "  email: user@example.com" & vbLf, post)
+        Assert.StartsWith("Activation key request received.", email.WebBrowser1.txtPage.Text)
+        Assert.Equal({"Please go to Online activation form and then use this option"}, Answering(AddressOf email.cmdPrintToFile.PerformClick))
+    End Sub
+
+    <Fact>
     Public Sub PrintToFile_FromThePage_ChecksTheValues_WritesProductCode_OpensIt()
         Dim email As frmEmail = RequestOnline()
         Dim page As List(Of TextBox) = email.WebBrowser1.pnlFields.Controls.OfType(Of TextBox)().ToList()
