@@ -68,11 +68,15 @@ Namespace My
             ElseIf result = DialogResult.Yes Then
                 Dim sLogData = File.ReadAllText(sLogFile)
                 Dim data As String = sError
-                If SendErrorReport(data) Then
-                    MsgBox("Report Sent.", , "Send Error Report")
-                Else
-                    MsgBox("Internet connection was not Found", , "No Internet Connection")
-                End If
+                Try
+                    If SendErrorReport(data) Then
+                        MsgBox("Report Sent.", , "Send Error Report")
+                    Else
+                        MsgBox("Internet connection was not Found", , "No Internet Connection")
+                    End If
+                Catch ex As Exception
+                    MsgBox("Report could not be sent.", , "Send Error Report")
+                End Try
             End If
         End Sub
 
@@ -87,7 +91,7 @@ Namespace My
             Dim uri As New System.Uri(uriString)
             ' An '&' would begin a new form field, so each one is sent as '#' and the whole report
             ' arrives as the single field "log".
-            data = "log=" + data.Replace("&", "#")
+            data = "log=" + WebUtility.UrlEncode(data.Replace("&", "#"))
 
             'Parse data to UTF8 code.
             Dim byteData As Byte() = Encoding.UTF8.GetBytes(data)
