@@ -53,6 +53,14 @@ Public Class frmDragandDropImage
         End If
 
     End Sub
+    Private Sub frmDragandDropImage_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles MyBase.FormClosed
+        Dim imgq As Image = PicboxQuestion.Image
+        PicboxQuestion.Image = Nothing
+        If imgq IsNot Nothing Then imgq.Dispose()
+        Dim imgc As Image = picboxcorans.Image
+        picboxcorans.Image = Nothing
+        If imgc IsNot Nothing Then imgc.Dispose()
+    End Sub
     Private Sub proctochange_controlcolortosnow()
         panelquestion.BackColor = Color.Snow
         panelanswer.BackColor = Color.Snow
