@@ -11,9 +11,6 @@ Partial Public Class frmexam
         Dim intcntr As Integer
         '---FOR SII AND MCMA TYPE QUESTIONS----
         If strQuestType = "S" Or strQuestType = "M" Then
-            If gblnrevbutclk Then
-                lblexplnrev.Top = lblmcsaans(intansopt - 1).Top + lblmcsaans(intansopt - 1).Height + 20
-            End If
             If strQuestType = "S" Then
                 For intcntr = 0 To intansopt - 1
                     If intcntr = 0 Then
@@ -55,6 +52,9 @@ Partial Public Class frmexam
                         End If
                     End If
                 Next
+            End If
+            If gblnrevbutclk Then
+                lblexplnrev.Top = lblmcsaans(intansopt - 1).Top + lblmcsaans(intansopt - 1).Height + 20
             End If
         ElseIf strQuestType = "TL" Then             'FTR THE TL TYPE  QUES
             ' The testlet question follows its description directly, and the picture follows the
@@ -305,6 +305,7 @@ Partial Public Class frmexam
         ' The index must exist in QuestIds. With no row, reading Item(0) fails.
         dtrques.Read()
         Call procto_dispquesandansoption(dtrques.Item(0))
+        dtrques.Close()
         '---- Used to display the qid and bookmarked-------  
         lblqid.Text = gintqid
         Call disp_bookmarkedques()
@@ -459,7 +460,7 @@ Partial Public Class frmexam
                 gblnrevincorrectques = False
             ElseIf gblnrevbutclk Then
                 gblnrevbutclk = False
-                Dispose(False)
+                Me.Dispose()
                 frmgrade.Show()
                 Exit Sub
             End If
