@@ -101,6 +101,7 @@ Partial Public Class frmexam
         End If
 
         ' "NA" is treated the same as an empty note.
+        Dim imgoldnotes As System.Drawing.Image = butnotes.Image
         If (strnotes <> "NA") And (strnotes <> "") Then
             butnotes.Enabled = True
             butnotes.Image = System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "/correct.gif")
@@ -108,6 +109,9 @@ Partial Public Class frmexam
         Else
             butnotes.Enabled = False
             butnotes.Image = Nothing
+        End If
+        If imgoldnotes IsNot Nothing Then
+            imgoldnotes.Dispose()
         End If
 
         readernotes.Close()
