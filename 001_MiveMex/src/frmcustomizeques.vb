@@ -118,10 +118,10 @@ Public Class frmcustomizeques
             ' counts as unticked.
             ichecked = Convert.ToBoolean(datagrdcustomize.Rows(i).Cells(3).Value)
             If ichecked = True Then
-                ' Questions are matched by category name, not index. If two categories share a
-                ' name, ticking one brings in the questions of both.
-                cmd = New OleDbCommand("select QId,categories.Index from Questions inner join Categories on Categories.Index = Questions.CatInd where Categories.CatName=?", con)
-                cmd.Parameters.AddWithValue("?", Convert.ToString(datagrdcustomize.Rows(i).Cells(1).Value))
+                ' Questions are matched by the category index kept in the S.No cell's Tag, so
+                ' categories that share a name stay apart.
+                cmd = New OleDbCommand("select QId,categories.Index from Questions inner join Categories on Categories.Index = Questions.CatInd where Categories.Index=?", con)
+                cmd.Parameters.AddWithValue("?", Convert.ToInt32(datagrdcustomize.Rows(i).Cells(0).Tag))
                 dr = cmd.ExecuteReader()
                 While dr.Read
                     cmd = New OleDbCommand("insert into Cust_Ques(Qid,catind)values(" & dr.Item(0) & "," & dr.Item(1) & ")", con)
