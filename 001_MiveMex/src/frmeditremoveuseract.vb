@@ -96,14 +96,14 @@ Public Class frmeditremoveuseract
         If MsgBox("Do you want to delete a row", MsgBoxStyle.YesNo) = MsgBoxResult.No Then
             Exit Sub
         End If
-        For i = 0 To dgeditremuseract.Rows.Count - 1
+        For i = dgeditremuseract.Rows.Count - 1 To 0 Step -1
             If i < dgeditremuseract.Rows.Count AndAlso dgeditremuseract.Rows(i).Selected = True Then
                 fs = dgeditremuseract.CurrentRow.Index
                 findex = i
                 Dim cmditemuseract As New OleDb.OleDbCommand("delete from multiuser_login where candid=?", con)
                 cmditemuseract.Parameters.AddWithValue("@candid", dgeditremuseract.Rows(i).Cells(0).Value)
                 cmditemuseract.ExecuteNonQuery()
-                dgeditremuseract.Rows.Remove(dgeditremuseract.CurrentRow)
+                dgeditremuseract.Rows.Remove(dgeditremuseract.Rows(i))
             End If
         Next
 

@@ -187,8 +187,9 @@ Public Class LoginTests
     End Sub
 
     <Fact>
-    Public Sub EditUsers_SavesChangedRowsAndDeletesTheSelectedOne()
+    Public Sub EditUsers_SavesChangedRowsAndDeletesTheSelectedOnes()
         Sql("insert into multiuser_login(candid,candname,emailid,passwd) values(3,'dave','dave@example.com','dave1')")
+        Sql("insert into multiuser_login(candid,candname,emailid,passwd) values(4,'erin','erin@example.com','erin1')")
         gblnedituser = True
         Dim frm As New frmmultiuserlogin
         frm.Show()
@@ -203,13 +204,15 @@ Public Class LoginTests
               OnForm(Of frmeditremoveuseract)(Sub(ed)
                                                   ed.dgeditremuseract.CurrentCell = ed.dgeditremuseract.Rows(2).Cells(1)
                                                   ed.dgeditremuseract.Rows(2).Selected = True
+                                                  ed.dgeditremuseract.Rows(3).Selected = True
                                                   ed.butdelete.PerformClick()
                                               End Sub),
               Answer("Yes", shown),
               OnForm(Of frmeditremoveuseract)(Sub(ed) ed.butclose.PerformClick()))
         Assert.Equal({"User account updated successfully", "Do you want to delete a row"}, shown)
         Assert.Equal("pupil@example.com", Scalar("select emailid from multiuser_login where candid=2"))
-        Assert.Equal(0L, Scalar("select count(*) from multiuser_login where candid=3"))
+        ' Both adjacent selected rows go.
+        Assert.Equal(0L, Scalar("select count(*) from multiuser_login where candid in (3,4)"))
         Sql("update multiuser_login set emailid='student@example.com' where candid=2")
     End Sub
 
