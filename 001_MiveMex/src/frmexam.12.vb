@@ -582,6 +582,7 @@ Partial Public Class frmexam
                 Exit Do
 
             Else
+                dbr.Close()
                 IntPrevQuestionId = mintCurQuesInd
                 butnext.Enabled = False
                 MsgBox("You are at the Last Question", MsgBoxStyle.Information, "Exam Questions")
