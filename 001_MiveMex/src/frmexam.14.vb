@@ -259,6 +259,7 @@ Partial Public Class frmexam
                     lblmcsaans(intcnt).BackColor = Color.FromArgb(255, 106, 106)
                 End If
             End If
+            dr1.Close()
             intcnt = intcnt + 1
         End While
         dr.Close()
