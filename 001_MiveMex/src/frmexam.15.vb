@@ -123,6 +123,7 @@ Partial Public Class frmexam
                 drans1.Read()
                 If drans1(0) = 0 Then
                     bolcorr = False
+                    drans1.Close()
                     Exit While
                 End If
                 drans1.Close()
