@@ -121,7 +121,7 @@ Partial Public Class frmexam
     ''' the explanation and notes buttons and fills the id and "N of M" labels.
     ''' </summary>
     Private Sub procto_dispstatus()
-        Dim s_ec_sta As String = ""
+        Dim s_ec_sta As String = "NA"
         butexit.Text = "&Close"
         butreview.Enabled = False
         butshowans.Enabled = False
@@ -178,12 +178,13 @@ Partial Public Class frmexam
         Dim com As New System.Data.OleDb.OleDbCommand("select notesfor_ques from User_Notes where Qid=" & CInt(gintqid), con)
         Dim mreader As System.Data.OleDb.OleDbDataReader
         mreader = com.ExecuteReader
-        ' With no User_Notes row s_ec_sta stays empty, which is not "NA", so the notes button is
-        ' enabled as well. A Null notesfor_ques fails the conversion to String.
+        ' With no User_Notes row s_ec_sta keeps "NA", so the notes button stays disabled. A Null
+        ' notesfor_ques fails the conversion to String.
         If mreader.HasRows = True Then
             mreader.Read()
             s_ec_sta = mreader.Item(0)
         End If
+        Dim oldimg As Image = butnotes.Image
         If s_ec_sta <> "NA" Then
             butnotes.Enabled = True
             ' correct.gif must be in the application folder, or Image.FromFile throws
@@ -194,6 +195,7 @@ Partial Public Class frmexam
             butnotes.Enabled = False
             butnotes.Image = Nothing
         End If
+        If oldimg IsNot Nothing Then oldimg.Dispose()
         mreader.Close()
         com = New OleDb.OleDbCommand("select count(*) from QuestIds", con)
         mreader = com.ExecuteReader
