@@ -132,7 +132,7 @@ Partial Class frmexam
         'mnuexit
         '
         Me.mnuexit.Name = "mnuexit"
-        Me.mnuexit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.E), System.Windows.Forms.Keys)
+        Me.mnuexit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Q), System.Windows.Forms.Keys)
         Me.mnuexit.Size = New System.Drawing.Size(196, 22)
         Me.mnuexit.Text = "E&xit"
         '
