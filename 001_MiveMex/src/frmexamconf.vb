@@ -187,7 +187,7 @@ Public Class frmexamconf
             validate_data = False
             txtnoofexams.Text = ""
             txtnoofexams.Focus()
-        ElseIf Val(txtnoofexams.Text) < d(0) And Val(txtnoofexams.Text) > 10 Then
+        ElseIf Val(txtnoofexams.Text) > d(0) Then
             MsgBox("Number of exams should be less than the default number of exams", MsgBoxStyle.Information, "Exams")
             validate_data = False
             txtnoofexams.Text = ""
@@ -274,8 +274,8 @@ Public Class frmexamconf
             validate_data = False
             txtexpscore.Text = ""
             txtexpscore.Focus()
-        Else : d.Close()
         End If
+        d.Close()
     End Function
 
     Private Sub txtnoofexams_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtnoofexams.KeyPress

@@ -222,9 +222,9 @@ Public Class ModeSetupTests
 
     <Fact>
     Public Sub ExamConfiguration_RefusesValuesOutsideTheLimits()
-        ' The exam count is refused only between 10 and a default above it.
+        ' The exam count is refused above the default.
         Exec("update AdminDef set ExamsDef=12 where [Index]=1")
-        Dim conf As frmexamconf = Refusals({Tuple.Create("txtnoofexams", "11"), Tuple.Create("txtnoofqusperexam", "15"), Tuple.Create("txtpasspercentage", "101"),
+        Dim conf As frmexamconf = Refusals({Tuple.Create("txtnoofexams", "13"), Tuple.Create("txtnoofqusperexam", "15"), Tuple.Create("txtpasspercentage", "101"),
                                             Tuple.Create("txtmaxscore", "1001"), Tuple.Create("txtmaxtime", "1000")})
         Assert.Equal({"Number of exams should be less than the default number of exams", "Number of questions per exam cannot be greater than total question",
                       "Pass Percentage should be Less than or Equal to 100", "Maximum score cannot be greater than 1000",
