@@ -421,8 +421,8 @@ Public Class frmgrade
         ' parse the reformatted text.
         gstrExamDate = CType(gstrExamDate, Date).ToString("d MMM yyyy")
 
-        Dim tstr_ftime As String = "hh:mm:ss"
-        ' "hh" is the 12-hour clock with no AM/PM marker, so 14:05:30 becomes 02:05:30.
+        Dim tstr_ftime As String = "HH:mm:ss"
+        ' "HH" is the 24-hour clock, so 14:05:30 stays 14:05:30.
         gstrExamTime = CType(gstrExamTime, Date).ToString(tstr_ftime)
 
         lbldate.Text = CStr(gstrExamDate)
@@ -570,6 +570,7 @@ Public Class frmgrade
                 If tobjOleDbDr1(0) = 0 Then
 
                     tblnattempt = False
+                    tobjOleDbDr1.Close()
                     Exit While
                 End If
                 tobjOleDbDr1.Close()
@@ -787,8 +788,8 @@ Public Class frmgrade
 
 
             update_attemptedflag(shqid)
-            tobjOleDbDr.Close()
         End If
+        tobjOleDbDr.Close()
 
 
     End Sub
@@ -845,8 +846,8 @@ Public Class frmgrade
         ' Any non-zero AnsSel marks the question attempted, whether or not it was graded correct.
         If tobjOleDbDr(0) <> 0 Then
             update_attemptedflag(shqid)
-            tobjOleDbDr.Close()
         End If
+        tobjOleDbDr.Close()
 
 
     End Sub
@@ -901,8 +902,8 @@ Public Class frmgrade
         tobjOleDbDr.Read()
         If tobjOleDbDr(0) <> 0 Then
             update_attemptedflag(shqid)
-            tobjOleDbDr.Close()
         End If
+        tobjOleDbDr.Close()
 
 
     End Sub
@@ -931,15 +932,14 @@ Public Class frmgrade
 
                 tchrcorans = CStr(tobjOleDbDr("Answer"))
                 tchrusrans = CStr(IIf(IsDBNull(tobjOleDbDr("AnsSel")), "", tobjOleDbDr("AnsSel")))
-                ' Attempted is set per non-empty row before the comparison, so rows after the
-                ' first mismatch are never checked for it.
+                ' Attempted is set per non-empty row before the comparison, and a mismatch does
+                ' not end the loop, so every row is checked for it.
                 If tchrusrans <> "" Then
                     update_attemptedflag(shqid)
                 End If
                 If UCase(tchrusrans) <> UCase(tchrcorans) Then
 
                     tblnattempt = False
-                    Exit While
                 End If
             End While
 
@@ -1342,7 +1342,11 @@ Public Class frmgrade
         End If
 
 
-        objOleDbCmd = New OleDbCommand("SELECT count(*) FROM ResultsBrief where FileName = ? ", con)
+        If gblnmuser = True Then
+            objOleDbCmd = New OleDbCommand("SELECT count(*) FROM Muser_ResultsBrief where FileName = ? ", con)
+        Else
+            objOleDbCmd = New OleDbCommand("SELECT count(*) FROM ResultsBrief where FileName = ? ", con)
+        End If
         objOleDbCmd.Parameters.AddWithValue("?", If(strfilename, ""))
         tobjOleDbDr = objOleDbCmd.ExecuteReader()
         tobjOleDbDr.Read()
@@ -1352,6 +1356,7 @@ Public Class frmgrade
             tobjOleDbDr.Close()
             Exit Sub
         End If
+        tobjOleDbDr.Close()
 
         Dim strpath As String
         strpath = App_path() & "\results\" & strfilename
@@ -1771,6 +1776,7 @@ Public Class frmgrade
 
             End With
 
+            myprintdlg.PrinterSettings = .PrinterSettings
             tdiaresult = myprintdlg.ShowDialog()
             .PrinterSettings = myprintdlg.PrinterSettings
             If tdiaresult = Windows.Forms.DialogResult.OK Then

@@ -109,7 +109,7 @@ Public Class ResultsTests
         ' The title is the exam name up to its first hyphen plus " Practice Tests".
         Assert.Equal("CCNA Routing and Switching Practice Tests", g.lblexamtitle.Text)
         Assert.Equal(DateTime.Now.ToString("d MMM yyyy"), g.lbldate.Text)
-        Assert.Matches("^[01]\d:[0-5]\d:[0-5]\d$", g.lbltime.Text)
+        Assert.Matches("^[0-2]\d:[0-5]\d:[0-5]\d$", g.lbltime.Text)
         Assert.Equal({2L, 3L, 7L}, Column("select QId from QuestIds where Incorrect = 1 order by QId"))
         Assert.Equal({7L}, Column("select QId from QuestIds where Attempted = 0"))
         Assert.Equal({2L, 3L, 7L}, Column("select Qid from incorrectquesexam order by Qid"))
@@ -240,6 +240,9 @@ Public Class ResultsTests
     Public Sub SendReport_PostsTheReportAndShowsTheServersReply()
         Dim g = Sitting(muser:=True)
         Click(g, "butsaveres_Click")
+        ' The same sitting again is refused.
+        Assert.Equal({"Result already saved"}, Click(g, "butsaveres_Click"))
+        Assert.Equal(1L, Scalar("select count(*) from Muser_ResultsBrief"))
         Assert.Equal("student|student|571|student@example.com", Scalar("select CandidateName||'|'||UserName||'|'||Score||'|'||Email_id from Muser_ResultsBrief"))
         Assert.Empty(Click(g, "butclose_Click"))
         Assert.Empty(Click(Open(Of frmmode)(), "mnumanagesavedres_Click"))
@@ -307,6 +310,8 @@ Public Class ResultsTests
         ' DT3: the text dropped, whatever its case.
         Assert.Equal("1 0 1", Graded("dragdroptype3ques", 10, "update DragNDrop1 set AnsSel = upper(Answer) where Answer <> 'NA'"))
         Assert.Equal("0 1 1", Graded("dragdroptype3ques", 10, "update DragNDrop1 set AnsSel = Question where Answer <> 'NA'"))
+        ' A blank first box with the others filled is still attempted.
+        Assert.Equal("0 1 1", Graded("dragdroptype3ques", 10, "update DragNDrop1 set AnsSel = Answer where Answer <> 'NA' and AnsInd > 1"))
         Assert.Equal("0 1 0", Graded("dragdroptype3ques", 10, ""))
         ' SIM1: the access point's answer against the expected one; "UA" is unanswered.
         Assert.Equal("1 0 1", Graded("waptypeques", 12, "update waptypeques set userans = 'CCNA-LAB'"))
