@@ -80,7 +80,6 @@ Public Class frmhtmlflashcard
             Me.WebBrowser1.Refresh()
             Me.WebBrowser1.Navigate(My.Application.Info.DirectoryPath & "\testexpln.html")
         End If
-        AddHandler Me.WebBrowser1.Document.Click, AddressOf WebBrowser1_click
 
     End Sub
 
@@ -214,6 +213,8 @@ Public Class frmhtmlflashcard
     ''' </summary>
     Private Sub WebBrowser1_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         Dim d As HtmlDocument = WebBrowser1.Document
+        RemoveHandler d.Click, AddressOf WebBrowser1_click
+        AddHandler d.Click, AddressOf WebBrowser1_click
         If gstrfontcolor = "black" Then
             d.BackColor = Color.Black
             d.ForeColor = Color.White
