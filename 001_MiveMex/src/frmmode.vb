@@ -57,6 +57,7 @@ Public Class frmmode
         End If
         ' The Exams column sets how many numbered exam buttons and menu items are built.
         noofexams = drtemp1(4)
+        drtemp1.Close()
         createradiobut_forexams()
         If rdoexammode.Enabled = False Then
             For cnt As Integer = 0 To noofexams - 1
@@ -395,6 +396,7 @@ Public Class frmmode
             gintExamTime = drtemp(2)
             gstrexamcode = drtemp(6)
         End If
+        drtemp.Close()
         ' The mode, configuration and report radio buttons all share TableLayoutPanel2, so they
         ' form one group. Checking rdoprevreport, as the menu does, unchecks learn and exam mode.
         If rdolearnmode.Checked = True Then
@@ -416,7 +418,6 @@ Public Class frmmode
             frmcanres.Show()
         Else
             MsgBox("Please select a option", MsgBoxStyle.Information, "Option")
-            drtemp.Close()
             Exit Sub
         End If
         ' "d MMM yyyy" gives the day without a leading zero, the abbreviated month name and a
@@ -566,6 +567,7 @@ Public Class frmmode
         panelselexam.Controls.Remove(rdoincorquesexam)
         panelselexam.Controls.Remove(butclearbookmark)
         panelselexam.Controls.Remove(butclearincorrect)
+        mnuexammode.DropDownItems.Clear()
 
     End Sub
     ''' <summary>
@@ -620,6 +622,7 @@ Public Class frmmode
             gintExamTime = drtemp(2)
             gstrexamcode = drtemp(6)
         End If
+        drtemp.Close()
         If rdolearnmode.Checked = True Then
             Dim frmstime As New frmsettings
             frmstime.Show()
