@@ -82,7 +82,7 @@ Public Class frmmultiuserlogin
 
             Dim frm As New frmmode
             frm.Show()
-            Me.Dispose(False)
+            Me.Dispose()
 
 
         End If

@@ -123,6 +123,8 @@ Public Class LoginTests
         Assert.Equal("student@example.com", modcon.gstremailid)
         Assert.False(CBool(Scalar("select rempasswd from multiuser_login where candname='student'")))
         Assert.Single(Application.OpenForms.OfType(Of frmmode)())
+        Assert.True(frm.IsDisposed)
+        Assert.False(frm.Visible)
     End Sub
 
     <Fact>
