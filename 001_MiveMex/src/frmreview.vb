@@ -50,7 +50,7 @@ Public Class frmreview
         cmdget_qn = New OleDbCommand(strsql, con)
         objreaderqn = cmdget_qn.ExecuteReader
         i = 0
-        ' Both counters advance once per QuestIds row. The helpers write to Rows(m_selectedrow),
+        ' Both counters advance once per row added to the grid. The helpers write to Rows(m_selectedrow),
         ' so that value must equal the index of the row just added when they run.
         m_selectedrow = 0
         datagrdreview.Rows.Clear()
@@ -77,10 +77,10 @@ Public Class frmreview
                 show_bookmarkquesincolor(objreaderqn("QID"))
                 check_attemptedques(objreaderqn("QID"), strqtype)
                 check_answercorrect(objreaderqn("QID"), strqtype)
+                i = i + 1
+                'showing the selected row for displaying in the datagrid
+                m_selectedrow = m_selectedrow + 1
             End If
-            i = i + 1
-            'showing the selected row for displaying in the datagrid
-            m_selectedrow = m_selectedrow + 1
             objreaderqn1.Close()
         End While
         objreaderqn.Close()
@@ -364,6 +364,7 @@ Public Class frmreview
                 tmpreader1.Read()
                 If tmpreader1.Item(0) = 0 Then
                     answerchk = False
+                    tmpreader1.Close()
                     Exit While
                 End If
                 tmpreader1.Close()
