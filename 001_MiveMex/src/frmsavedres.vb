@@ -605,6 +605,15 @@ Public Class frmsavedres
 
         cmd = New OleDbCommand("update DragNDrop1 set AnsSel=null", con)
         cmd.ExecuteNonQuery()
+
+        cmd = New OleDbCommand("update DragDropType1 set AnsSel=0", con)
+        cmd.ExecuteNonQuery()
+
+        cmd = New OleDbCommand("delete * from accpoint_wireless where userstatus=" & True, con)
+        cmd.ExecuteNonQuery()
+
+        cmd = New OleDbCommand("delete * from accpoint_macfilter where userstatus=" & True, con)
+        cmd.ExecuteNonQuery()
         '==============================================================================
     End Sub
 
@@ -662,7 +671,7 @@ Public Class frmsavedres
                                 cmd.ExecuteNonQuery()
                             End If
 
-                            dgsavedres.Rows.Remove(dgsavedres.CurrentRow)
+                            dgsavedres.Rows.RemoveAt(i)
                         End If
                     End If
                 Next
