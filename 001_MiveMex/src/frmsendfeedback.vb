@@ -100,21 +100,24 @@ Public Class frmsendfeedback
                 ' cannot be changed once the body stream is open.
                 Request.Method = "POST"
                 Request.ContentType = "application/x-www-form-urlencoded"
-                Dim RequestStream As Stream = Request.GetRequestStream()
-                'Post the Request
-                RequestStream.Write(byteData, 0, byteData.Length)
-                ' The request stream must be closed before GetResponse.
-                RequestStream.Close()
-                Dim response As WebResponse = Request.GetResponse()
-                'Response Stream
-                ResponseStream = response.GetResponseStream()
-                'Read the response
-                Dim responseRead As StreamReader = New StreamReader(ResponseStream)
-                Dim result As String = responseRead.ReadToEnd()
-                responseRead.Close()
-                ResponseStream.Close()
-                MsgBox(result)
-                response.Close()
+                Using RequestStream As Stream = Request.GetRequestStream()
+                    'Post the Request
+                    RequestStream.Write(byteData, 0, byteData.Length)
+                    ' The request stream must be closed before GetResponse.
+                    RequestStream.Close()
+                End Using
+                Using response As WebResponse = Request.GetResponse()
+                    'Response Stream
+                    ResponseStream = response.GetResponseStream()
+                    'Read the response
+                    Using responseRead As StreamReader = New StreamReader(ResponseStream)
+                        Dim result As String = responseRead.ReadToEnd()
+                        responseRead.Close()
+                        ResponseStream.Close()
+                        MsgBox(result)
+                    End Using
+                    response.Close()
+                End Using
                 ' The form closes only after a reply is read. On any exception it stays open with
                 ' the typed text kept.
                 Me.Close()
