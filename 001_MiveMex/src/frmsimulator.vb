@@ -616,7 +616,7 @@ Public Class frmsimulator
                 panelsimuques.VerticalScroll.Value = panelsimuques.VerticalScroll.Minimum
             End If
         Else
-            If panelsimuques.VerticalScroll.Value + 2 <= panelsimuques.VerticalScroll.Minimum Then
+            If panelsimuques.VerticalScroll.Value + 2 <= panelsimuques.VerticalScroll.Maximum Then
                 panelsimuques.VerticalScroll.Value += 2
             Else
                 panelsimuques.VerticalScroll.Value = panelsimuques.VerticalScroll.Maximum
@@ -640,7 +640,7 @@ Public Class frmsimulator
                 panelsimdes.VerticalScroll.Value = panelsimdes.VerticalScroll.Minimum
             End If
         Else
-            If panelsimdes.VerticalScroll.Value + 2 <= panelsimdes.VerticalScroll.Minimum Then
+            If panelsimdes.VerticalScroll.Value + 2 <= panelsimdes.VerticalScroll.Maximum Then
                 panelsimdes.VerticalScroll.Value += 2
             Else
                 panelsimdes.VerticalScroll.Value = panelsimdes.VerticalScroll.Maximum
