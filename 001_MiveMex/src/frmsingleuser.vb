@@ -75,6 +75,7 @@ Public Class frmsingleuser
                 If InStr(tmp, "Email") <> 0 Then ee = ProcessLine1(Line)
 
             End While
+            sr.Close()
 
             txtuname.Text = Trim(str)
 
@@ -231,7 +232,7 @@ Public Class frmsingleuser
         gstrsuser = str
         f = New frmmode
         f.Show()
-        Me.Dispose(False)
+        Me.Dispose()
 
     End Sub
 

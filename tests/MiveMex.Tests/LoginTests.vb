@@ -41,6 +41,8 @@ Public Class LoginTests
         Assert.Equal(1L, Scalar("select count(*) from Singuser_login where User_Name='alice'"))
         Assert.Equal("alice", modcon.gstrsuser)
         Assert.True(frm.IsDisposed)
+        ' The log-in window leaves the screen too.
+        Assert.False(frm.Visible)
         Assert.True(Application.OpenForms.OfType(Of frmmode)().Single().Visible)
     End Sub
 
