@@ -28,18 +28,22 @@ Module modqusset
     End Sub
     Private Sub procto_randomizequs(ByVal strfieldname As String)
         ' Range is read once per set, after earlier sets removed their ids.
-        Dim tcmd As New OleDbCommand("select min(Qid),max(Qid) from QuestIds", con)
+        Dim tcmd As New OleDbCommand("select min(Qid),max(Qid),count(Qid) from QuestIds", con)
         Dim treader As OleDbDataReader = tcmd.ExecuteReader
         Dim tintminqid As Int16
         Dim tintmaxqid, tintnewqid, intcnt As Int16
         Dim tintqidarr(0) As Integer
+        Dim tintpoolcnt As Integer
         If treader.HasRows Then
             treader.Read()
-            tintminqid = treader.Item(0)
-            tintmaxqid = treader.Item(1)
+            tintpoolcnt = treader.Item(2)
+            If tintpoolcnt > 0 Then
+                tintminqid = treader.Item(0)
+                tintmaxqid = treader.Item(1)
+            End If
         End If
         treader.Close()
-        Do While True
+        Do While intcnt < tintpoolcnt
             Randomize()
             ' With min 5 and max 20, Int(16 * Rnd() + 5) gives 5 to 20.
             tintnewqid = Int(((tintmaxqid - tintminqid) + 1) * Rnd() + tintminqid)
@@ -58,8 +62,8 @@ Module modqusset
                 End If
                 treader2.Close()
             End If
-            If intcnt >= gintExTotQues Then Exit Do
             treader.Close()
+            If intcnt >= gintExTotQues Then Exit Do
         Loop
         proctodelete_qids(tintqidarr)
     End Sub
