@@ -23,6 +23,10 @@ Public Class frmhtmlflashcard
         End If
 
         rd.Close()
-        WebBrowser1.Navigate(My.Application.Info.DirectoryPath & "\" & str)
+        If str <> "" Then
+            WebBrowser1.Navigate(My.Application.Info.DirectoryPath & "\" & str)
+        Else
+            WebBrowser1.DocumentText = "<html><body>No card is available for this question.</body></html>"
+        End If
     End Sub
 End Class
