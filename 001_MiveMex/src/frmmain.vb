@@ -7,7 +7,7 @@ Public Class frmmain
     End Sub
 
     ''' <summary>
-    ''' If the licence is valid the exam window opens and this splash is disposed; otherwise the
+    ''' If the licence is valid the exam window opens and this splash is hidden; otherwise the
     ''' application exits.
     ''' </summary>
     Private Sub procto_calldll()
@@ -38,7 +38,7 @@ Public Class frmmain
                 Dim frmsingleuserobj As New frmsingleuser
                 frmsingleuserobj.Show()
             End If
-            Me.Dispose(False)
+            Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
         Else
             System.Windows.Forms.Application.Exit()
         End If

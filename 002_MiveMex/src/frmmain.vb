@@ -12,8 +12,8 @@ Public Class frmmain
         'linking of object 
         Dim url As New frmsingleuser
         url.Show()
-        'exit main form
-        Me.Dispose(False)
+        'hide main form
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
     End Sub
 
     Private Sub procto_calldll()
