@@ -30,6 +30,7 @@ Public Class frmsettings
         drdtotques = cmdtotquest.ExecuteReader
         drdtotques.Read()
         intTotalQuest = drdtotques.Item(0)
+        drdtotques.Close()
         lbltotalques.Text = intTotalQuest.ToString()
         txtnoofques.Text = intTotalQuest.ToString()
         ' With no trial questions, both boxes show zero.
@@ -40,7 +41,7 @@ Public Class frmsettings
         txtnoofques.ReadOnly = True
         txtstartfrom.ReadOnly = True
         ' Checking this button raises rdoselallques_CheckedChanged, which puts the start back to 1
-        ' and the count to intTotalQuest, overwriting the values set above.
+        ' (or 0 when there are no questions) and the count to intTotalQuest.
         rdoselallques.Checked = True
         txtexamduration.Text = 30
     End Sub
@@ -48,6 +49,7 @@ Public Class frmsettings
     Private Sub rdoselallques_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rdoselallques.CheckedChanged
         If rdoselallques.Checked = True Then
             txtstartfrom.Text = 1
+            If intTotalQuest = 0 Then txtstartfrom.Text = 0
             txtnoofques.Text = intTotalQuest
             lbltotalques.Text = intTotalQuest
             txtnoofques.ReadOnly = True
@@ -137,6 +139,7 @@ Public Class frmsettings
                 txtnoofques.Text = drdcuquestotal.Item(0)
                 lbltotalques.Text = drdcuquestotal.Item(0)
             End If
+            drdcuquestotal.Close()
         End If
         ' This runs on both checking and unchecking, whenever the count reads zero.
         If Val(txtnoofques.Text) = 0 Then

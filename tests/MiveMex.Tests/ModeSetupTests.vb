@@ -292,6 +292,17 @@ Public Class ModeSetupTests
                       "Please Specify the Time Less than or equal to 30 Minutes"}, shown)
         Assert.False(settings.IsDisposed)
         Assert.Empty(Application.OpenForms.OfType(Of frmexam)())
+        ' With no trial questions, the whole pool has nothing to give.
+        settings.Dispose()
+        Dim trial = Scalar("select TrailVersionQuests from AdminConfig")
+        Exec("update AdminConfig set TrailVersionQuests=0")
+        Try
+            settings = ShowSettings()
+            Assert.Equal({"Questions are not available"}, Answering(Sub() settings.butnext.PerformClick()))
+            Assert.Empty(Application.OpenForms.OfType(Of frmexam)())
+        Finally
+            Exec("update AdminConfig set TrailVersionQuests=?", trial)
+        End Try
     End Sub
 
     ' ---- Job 5: customising the question categories ----
