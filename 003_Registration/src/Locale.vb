@@ -15,8 +15,8 @@ Module Locale
     '--------------------------------------------------------------------
     '   Locale API declares
     '--------------------------------------------------------------------
-    Public Declare Function GetThreadLocale Lib "kernel32" () As Long
-    Public Declare Function GetSystemDefaultLCID Lib "kernel32" () As Long
+    Public Declare Function GetThreadLocale Lib "kernel32" () As Integer
+    Public Declare Function GetSystemDefaultLCID Lib "kernel32" () As Integer
     ''' <summary>
     ''' The ANSI form returns text in the system code page.
     ''' </summary>

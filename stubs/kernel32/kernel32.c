@@ -155,15 +155,15 @@ static int lcid_of_tag(const char *tag)
     return r != NULL ? r->lcid : LOCALE_CUSTOM_UNSPECIFIED;
 }
 
-/* Locale.vb declares these two "As Long" (64-bit), so the whole 64-bit result is given. */
-int64_t GetThreadLocale(void)
+/* Locale.vb declares these two "As Integer": an LCID is 32 bits. */
+int32_t GetThreadLocale(void)
 {
     char tag[64];
     thread_tag(tag, sizeof tag);
     return lcid_of_tag(tag);
 }
 
-int64_t GetSystemDefaultLCID(void)
+int32_t GetSystemDefaultLCID(void)
 {
     char tag[64];
     system_tag(tag, sizeof tag);
