@@ -1,6 +1,6 @@
 ' STAND-IN for the outside drag-cursor library "gCursorLib" (component gCursor and class TextShadower), whose
 ' binary is not part of this project. It is not the original library: it has only the members the program
-' uses (frmexam.Designer.vb, frmexam.8.vb, frmexam.12.vb) and draws a plain text label cursor.
+' uses (frmexam.Designer.vb, frmexam.SaveAnswersAndDragging.vb, frmexam.ReviewAnswersAndButtons.vb) and draws a plain text label cursor.
 ' MakeCursor draws gText in gFont with gTextColor on a gTextBoxColor box with a gTextBorderColor frame (and a
 ' gTextShadowColor shadow when gTextShadow is True) into a bitmap, and gCursor returns that bitmap as a Cursor.
 ' Under Mono on X11 the cursor is made in full colour with libXcursor (Mono's own Cursor(Stream) path makes
