@@ -44,7 +44,7 @@ Public Class ModeSetupTests
         modcon.gblndisares = False
     End Sub
 
-    ' ---- Job 1: the mode screen ----
+    ' ---- the mode screen ----
 
     <Fact>
     Public Sub ModeScreen_ShowsTheExamsAndClearsBookmarkedAndIncorrectQuestions()
@@ -105,7 +105,7 @@ Public Class ModeSetupTests
         Assert.False(mode.rdoexamconf.Enabled OrElse mode.rdoprevreport.Enabled OrElse mode.mnumanagesavedres.Enabled)
     End Sub
 
-    ' ---- Job 2: starting an exam in exam mode ----
+    ' ---- starting an exam in exam mode ----
 
     <Fact>
     Public Sub ExamMode_StartsEachExamWithItsQuestionsAndTitle()
@@ -156,7 +156,7 @@ Public Class ModeSetupTests
         Assert.Equal(0L, Scalar("select count(*) from QuestIds"))
     End Sub
 
-    ' ---- Job 3: exam configuration ----
+    ' ---- exam configuration ----
 
     <Fact>
     Public Sub ExamConfiguration_LoadsShowsDefaultsSavesAndCancels()
@@ -233,7 +233,7 @@ Public Class ModeSetupTests
         Assert.Equal({"", "15", "", "", ""}, {conf.txtnoofexams, conf.txtnoofqusperexam, conf.txtpasspercentage, conf.txtmaxscore, conf.txtmaxtime}.Select(Function(b) CStr(b.Tag)))
     End Sub
 
-    ' ---- Job 4: learn-mode set-up ----
+    ' ---- learn-mode set-up ----
 
     <Fact>
     Public Sub LearnMode_StartsFromTheSetupAndBookmarksComeBackAsBookmarkedOnly()
@@ -305,7 +305,7 @@ Public Class ModeSetupTests
         End Try
     End Sub
 
-    ' ---- Job 5: customising the question categories ----
+    ' ---- customising the question categories ----
 
     <Fact>
     Public Sub Customise_SavesTheTickedCategoriesAndCancelKeepsAll()
