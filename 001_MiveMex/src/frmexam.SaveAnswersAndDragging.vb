@@ -270,7 +270,7 @@ Partial Public Class frmexam
 			If strans = stranssel Then
 				lbldragtype2ans(intcounter).BackColor = Color.PaleGreen
 			Else
-				lbldragtype2ans(intcounter).BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(106, Byte), Integer), CType(CType(106, Byte), Integer))
+				lbldragtype2ans(intcounter).BackColor = Color.FromArgb(255, 106, 106)
 			End If
 			intcounter += 1
 		End While

@@ -460,7 +460,7 @@ Partial Public Class frmexam
                         readercorrectans = cmdnew1.ExecuteReader
                         readercorrectans.Read()
                         If readercorrectans(0) <> readertransltorsans(0) Then
-                            rdotestsim(norow).BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(106, Byte), Integer), CType(CType(106, Byte), Integer))
+                            rdotestsim(norow).BackColor = Color.FromArgb(255, 106, 106)
 
 
                         Else
@@ -509,7 +509,7 @@ Partial Public Class frmexam
                         readercorrectans = cmdnew1.ExecuteReader
                         readercorrectans.Read()
                         If readercorrectans(0) <> readertransltorsans(0) Then
-                            chktestsim(norow).BackColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(106, Byte), Integer), CType(CType(106, Byte), Integer))
+                            chktestsim(norow).BackColor = Color.FromArgb(255, 106, 106)
 
 
                         Else
