@@ -522,8 +522,8 @@ Public Class frmgrade
 
         Dim tobjOleDbCmd, objOleDbCmd As OleDbCommand
         Dim tobjOleDbDr, tobjOleDbDr1 As OleDbDataReader
-        Dim tblnattempt As Boolean
-        tblnattempt = True
+        Dim tblncorrect As Boolean
+        tblncorrect = True
 
         tobjOleDbCmd = New OleDbCommand("select count(*) from Answers where Qid=" & shqid & " and CorrectAns=Yes", con)
         tobjOleDbDr = tobjOleDbCmd.ExecuteReader()
@@ -555,7 +555,7 @@ Public Class frmgrade
         ' The count test runs first, so extra selections fail without the per-answer lookups
         ' below.
         If tbankanscount <> tintnum Then
-            tblnattempt = False
+            tblncorrect = False
         Else
 
 
@@ -569,7 +569,7 @@ Public Class frmgrade
                 tobjOleDbDr1.Read()
                 If tobjOleDbDr1(0) = 0 Then
 
-                    tblnattempt = False
+                    tblncorrect = False
                     tobjOleDbDr1.Close()
                     Exit While
                 End If
@@ -581,7 +581,7 @@ Public Class frmgrade
         End If
 
 
-        If tblnattempt Then
+        If tblncorrect Then
             CatCorAns = CatCorAns + 1
             CorAnswers = CorAnswers + 1
             'Updating the table
@@ -802,8 +802,8 @@ Public Class frmgrade
 
         Dim tobjOleDbCmd As OleDbCommand
         Dim tobjOleDbDr As OleDbDataReader
-        Dim tblnattempt As Boolean
-        tblnattempt = True
+        Dim tblncorrect As Boolean
+        tblncorrect = True
         'Fetching correct answer   
         tobjOleDbCmd = New OleDbCommand("select AnsSrno,AnsSel from DragNDrop where Qid=" & shqid & " and AnsCor=yes", con)
         tobjOleDbDr = tobjOleDbCmd.ExecuteReader()
@@ -812,7 +812,7 @@ Public Class frmgrade
 
             ' The first mismatch decides the result, so later rows are not compared.
             If tobjOleDbDr("AnsSrno") <> tobjOleDbDr("Anssel") Then
-                tblnattempt = False
+                tblncorrect = False
                 Exit While
 
             End If
@@ -820,7 +820,7 @@ Public Class frmgrade
         End While
         tobjOleDbDr.Close()
 
-        If tblnattempt = True Then
+        If tblncorrect = True Then
             CatCorAns = CatCorAns + 1
             CorAnswers = CorAnswers + 1
             'Updating the table
@@ -860,8 +860,8 @@ Public Class frmgrade
 
         Dim tobjOleDbCmd As OleDbCommand
         Dim tobjOleDbDr As OleDbDataReader
-        Dim tblnattempt As Boolean
-        tblnattempt = True
+        Dim tblncorrect As Boolean
+        tblncorrect = True
         'Fetching correct answer   
         tobjOleDbCmd = New OleDbCommand("SELECT dispcoranssrno,AnsSel FROM DragDropType1 where QId = " & shqid & " and dispcoranssrno<>0", con)
         tobjOleDbDr = tobjOleDbCmd.ExecuteReader()
@@ -869,7 +869,7 @@ Public Class frmgrade
         While tobjOleDbDr.Read()
 
             If tobjOleDbDr("Dispcoranssrno") <> tobjOleDbDr("AnsSel") Then
-                tblnattempt = False
+                tblncorrect = False
                 Exit While
 
             End If
@@ -877,7 +877,7 @@ Public Class frmgrade
         End While
         tobjOleDbDr.Close()
 
-        If tblnattempt = True Then
+        If tblncorrect = True Then
             CatCorAns = CatCorAns + 1
             CorAnswers = CorAnswers + 1
             'Updating the table
@@ -918,8 +918,8 @@ Public Class frmgrade
         Dim tobjOleDbCmd As OleDbCommand
         Dim tobjOleDbDr As OleDbDataReader
         Dim tchrcorans, tchrusrans As String
-        Dim tblnattempt As Boolean
-        tblnattempt = True
+        Dim tblncorrect As Boolean
+        tblncorrect = True
         'Fetching correct answer
         'HERE ORDER BY INDEX AS SUCH NOT GIVEN FOR DRAG DROP TYPE3 QUESTIONS BECAUSE FOR EACH INDEX IN DRAGNDROP1 TABLE THERE CAN BE MORE THAN ONE ANSWER
         tobjOleDbCmd = New OleDbCommand("select Answer,AnsSel from DragNDrop1 where Qid=" & shqid & " and Answer<> 'NA'", con)
@@ -939,14 +939,14 @@ Public Class frmgrade
                 End If
                 If UCase(tchrusrans) <> UCase(tchrcorans) Then
 
-                    tblnattempt = False
+                    tblncorrect = False
                 End If
             End While
 
 
         End If
         tobjOleDbDr.Close()
-        If tblnattempt = True Then
+        If tblncorrect = True Then
             CatCorAns = CatCorAns + 1
             CorAnswers = CorAnswers + 1
             tobjOleDbCmd = New OleDbCommand("update QuestIds set Incorrect=No where Qid=" & shqid, con)
@@ -971,10 +971,10 @@ Public Class frmgrade
         Dim tobjOleDbCmd As OleDbCommand
         Dim tobjOleDbDr As OleDbDataReader
         Dim tstrcorans, tstrusrans As String
-        Dim tstrqtitlevalue, tstrstategvalue As String
+        Dim tstrcandans, tstrstategvalue As String
         tstrcorans = ""
         tstrstategvalue = ""
-        tstrqtitlevalue = ""
+        tstrcandans = ""
         If gblnResOpen Then
             save_useransto_waptable(shqid)
         End If
@@ -986,9 +986,9 @@ Public Class frmgrade
         If tobjOleDbDr.HasRows Then
             tobjOleDbDr.Read()
             tstrcorans = tobjOleDbDr(1)
-            tstrqtitlevalue = tobjOleDbDr(2)
+            tstrcandans = tobjOleDbDr(2)
 
-            If tstrqtitlevalue <> "UA" Then
+            If tstrcandans <> "UA" Then
                 update_attemptedflag(shqid)
 
             End If
@@ -999,7 +999,7 @@ Public Class frmgrade
 
         ' With no waptypeques row, both strings stay empty and compare equal, so the question
         ' counts as correct.
-        If tstrcorans = tstrqtitlevalue Then
+        If tstrcorans = tstrcandans Then
             CatCorAns = CatCorAns + 1
             CorAnswers = CorAnswers + 1
             tobjOleDbCmd = New OleDbCommand("update QuestIds set Incorrect=no where Qid=" & shqid, con)
@@ -1321,9 +1321,9 @@ Public Class frmgrade
 
         Dim tddate As Date = CType(gstrExamDate, Date)
 
-        Dim strczone As String
-        strczone = Format(tddate, "M/d/yy")
-        strczone = Replace(strczone, "/", "")
+        Dim strfiledate As String
+        strfiledate = Format(tddate, "M/d/yy")
+        strfiledate = Replace(strfiledate, "/", "")
 
         Dim tstrttime As String = Replace(CStr(gstrExamTime), ":", "")
         ' LSet to length − 2 drops the two seconds digits. For example, 02:05:30 becomes 020530,
@@ -1333,11 +1333,11 @@ Public Class frmgrade
         If gblnmuser = True Then
 
 
-            strfilename = gstrmuser + "_" + strczone + "_" + tstrttime
+            strfilename = gstrmuser + "_" + strfiledate + "_" + tstrttime
         Else
 
 
-            strfilename = gstrsuser + "_" + strczone + "_" + tstrttime
+            strfilename = gstrsuser + "_" + strfiledate + "_" + tstrttime
 
         End If
 
@@ -1475,9 +1475,9 @@ Public Class frmgrade
         tobjOleDbDr.Close()
 
         Dim ddate As Date = CType(gstrExamDate, Date)
-        Dim strzone As String
-        strzone = Format(ddate, "M/d/yy")
-        Dim strwzone As String = CStr(gstrExamTime)
+        Dim strexdate As String
+        strexdate = Format(ddate, "M/d/yy")
+        Dim strextime As String = CStr(gstrExamTime)
         If gblnmuser Then
             ' OLE DB parameters are positional, so the AddWithValue calls must keep the same order
             ' as the column list.
@@ -1487,9 +1487,9 @@ Public Class frmgrade
             objOleDbCmd.Parameters.AddWithValue("?", If(gstrmuser, ""))
             objOleDbCmd.Parameters.AddWithValue("?", If(gstrmuser, ""))
             objOleDbCmd.Parameters.AddWithValue("?", If(gstrExamName, ""))
-            objOleDbCmd.Parameters.AddWithValue("?", strzone)
+            objOleDbCmd.Parameters.AddWithValue("?", strexdate)
             ' ExTime is stored with a leading space.
-            objOleDbCmd.Parameters.AddWithValue("?", " " & strwzone)
+            objOleDbCmd.Parameters.AddWithValue("?", " " & strextime)
             objOleDbCmd.Parameters.AddWithValue("?", mintScoreObt)
             objOleDbCmd.Parameters.AddWithValue("?", mintPassScore)
             objOleDbCmd.Parameters.AddWithValue("?", mintMaxScore)
@@ -1506,8 +1506,8 @@ Public Class frmgrade
             objOleDbCmd.Parameters.AddWithValue("?", If(gstrsuser, ""))
             objOleDbCmd.Parameters.AddWithValue("?", If(gstrsuser, ""))
             objOleDbCmd.Parameters.AddWithValue("?", If(gstrExamName, ""))
-            objOleDbCmd.Parameters.AddWithValue("?", strzone)
-            objOleDbCmd.Parameters.AddWithValue("?", " " & strwzone)
+            objOleDbCmd.Parameters.AddWithValue("?", strexdate)
+            objOleDbCmd.Parameters.AddWithValue("?", " " & strextime)
             objOleDbCmd.Parameters.AddWithValue("?", mintScoreObt)
             objOleDbCmd.Parameters.AddWithValue("?", mintPassScore)
             objOleDbCmd.Parameters.AddWithValue("?", mintMaxScore)
@@ -1671,7 +1671,7 @@ Public Class frmgrade
     Private Sub fetchansforWAPtypeques(ByVal shqid As Short)
         Dim tobjOleDbCmd As OleDbCommand
         Dim tobjOleDbDr As OleDbDataReader
-        Dim tstrstateg As String = ""
+        Dim tstrmacfilterstate As String = ""
         Dim tstrmacfilterdet As String = ""
 
         'implementation for wireless lan configuration
@@ -1679,10 +1679,10 @@ Public Class frmgrade
         tobjOleDbDr = tobjOleDbCmd.ExecuteReader()
         If tobjOleDbDr.HasRows Then
             tobjOleDbDr.Read()
-            tstrstateg = tobjOleDbDr(6)
+            tstrmacfilterstate = tobjOleDbDr(6)
 
 
-            If tstrstateg = "Enable" Then
+            If tstrmacfilterstate = "Enable" Then
                 tstrmacfilterdet = functo_retmacfilterdet(shqid)
                 objwriter.WriteLine("sim1field1 :" & tobjOleDbDr(0) & "#" & tobjOleDbDr(1) & "#" & tobjOleDbDr(2) & "#" & tobjOleDbDr(3) & "#" & tobjOleDbDr(4) & "#" & tobjOleDbDr(5) & "#" & tobjOleDbDr(6) & "#" & tobjOleDbDr(7) & "#" & tobjOleDbDr(8) _
                                     & vbCrLf & "sim1macdet " & "#" & tstrmacfilterdet)
