@@ -97,37 +97,37 @@ Module modcon
     End Sub
 
     Private Sub fetchadvoptfrom_xmlfile()
-        Dim strmultuse, strcuser, streuser, strexsetup, strdislm As String
-        Dim strdisereview, strdiscre, strsendres, strdisexconf, strdisbr As String
+        Dim strmultuse, stredituserac, strenafinalexam, strcruserac, strdislm As String
+        Dim strdisereview, stremailrep, strdisaexamconf, strdisaexamresview, strdisbr As String
         Dim examnum As String
         Dim i As Integer
         Dim XML_Doc As New System.Xml.XmlDataDocument()
         ' With no resolver, loading the file does not fetch external entities or DTDs.
         XML_Doc.XmlResolver = Nothing
-        Dim st As String
+        Dim stradvopt As String
         ' Multiuser is cleared first so that it stays off when advopt.xml is absent.
         gblnmuser = False
         If System.IO.File.Exists(App_path() & "\advopt.xml") = True Then
             Dim objFileStream As New System.IO.FileStream(App_path() & "\advopt.xml", System.IO.FileMode.Open, System.IO.FileAccess.Read)
             XML_Doc.Load(objFileStream)
-            Dim e_listColouredEls As System.Xml.XmlNodeList = XML_Doc.GetElementsByTagName("ExamDetails")
+            Dim xmlexamdetails As System.Xml.XmlNodeList = XML_Doc.GetElementsByTagName("ExamDetails")
 
             ' Child elements are read by position 0 to 9, so their order in advopt.xml fixes which
             ' option each value sets.
-            For i = 0 To e_listColouredEls.Count - 1
-                e_listColouredEls.Item(i).ChildNodes.Item(0).InnerText.Trim()
-                examnum = e_listColouredEls.Item(i).ChildNodes.Item(0).InnerText.Trim()
-                strmultuse = e_listColouredEls.Item(i).ChildNodes.Item(1).InnerText.Trim()
-                strexsetup = e_listColouredEls.Item(i).ChildNodes.Item(2).InnerText.Trim()
-                strcuser = e_listColouredEls.Item(i).ChildNodes.Item(3).InnerText.Trim()
-                strdislm = e_listColouredEls.Item(i).ChildNodes.Item(4).InnerText.Trim()
-                streuser = e_listColouredEls.Item(i).ChildNodes.Item(5).InnerText.Trim()
-                strsendres = e_listColouredEls.Item(i).ChildNodes.Item(6).InnerText.Trim()
-                strdisexconf = e_listColouredEls.Item(i).ChildNodes.Item(7).InnerText.Trim()
-                strdiscre = e_listColouredEls.Item(i).ChildNodes.Item(8).InnerText.Trim()
-                strdisbr = e_listColouredEls.Item(i).ChildNodes.Item(9).InnerText.Trim()
-                st = examnum & "#" & strmultuse & "#" & strexsetup & "#" & strcuser & "#" & strdislm & "#" & streuser & "#" & strsendres & "#" & strdisexconf & "#" & strdiscre & "#" & strdisbr
-                insertupdate_advopttable(st)
+            For i = 0 To xmlexamdetails.Count - 1
+                xmlexamdetails.Item(i).ChildNodes.Item(0).InnerText.Trim()
+                examnum = xmlexamdetails.Item(i).ChildNodes.Item(0).InnerText.Trim()
+                strmultuse = xmlexamdetails.Item(i).ChildNodes.Item(1).InnerText.Trim()
+                strcruserac = xmlexamdetails.Item(i).ChildNodes.Item(2).InnerText.Trim()
+                stredituserac = xmlexamdetails.Item(i).ChildNodes.Item(3).InnerText.Trim()
+                strdislm = xmlexamdetails.Item(i).ChildNodes.Item(4).InnerText.Trim()
+                strenafinalexam = xmlexamdetails.Item(i).ChildNodes.Item(5).InnerText.Trim()
+                strdisaexamconf = xmlexamdetails.Item(i).ChildNodes.Item(6).InnerText.Trim()
+                strdisaexamresview = xmlexamdetails.Item(i).ChildNodes.Item(7).InnerText.Trim()
+                stremailrep = xmlexamdetails.Item(i).ChildNodes.Item(8).InnerText.Trim()
+                strdisbr = xmlexamdetails.Item(i).ChildNodes.Item(9).InnerText.Trim()
+                stradvopt = examnum & "#" & strmultuse & "#" & strcruserac & "#" & stredituserac & "#" & strdislm & "#" & strenafinalexam & "#" & strdisaexamconf & "#" & strdisaexamresview & "#" & stremailrep & "#" & strdisbr
+                insertupdate_advopttable(stradvopt)
             Next
 
             ' This reloads the global flags from the row just written.
@@ -140,20 +140,20 @@ Module modcon
         End If
     End Sub
 
-    Private Sub insertupdate_advopttable(ByVal strres As String)
-        Dim enafexsetup As Boolean
-        Dim disdislogin As Boolean
-        Dim discu As Boolean
-        Dim disedit As Boolean
+    Private Sub insertupdate_advopttable(ByVal stradvopt As String)
+        Dim blnenafinalexam As Boolean
+        Dim blndisaexamresview As Boolean
+        Dim blncruserac As Boolean
+        Dim blnedituserac As Boolean
         Dim disdisplreview As Boolean
-        Dim disdisplres As Boolean
-        Dim disemailres As Boolean
-        Dim discreview As Boolean
+        Dim blndisalmode As Boolean
+        Dim blndisaexamconf As Boolean
+        Dim blnemailrep As Boolean
         Dim examnum As String = ""
-        Dim disdisbr As Boolean
+        Dim blndisaexamreview As Boolean
         Dim cmd As System.Data.OleDb.OleDbCommand
-        Dim strspl() As String = Split(strres, "#")
-        Dim cadb As Boolean
+        Dim strspl() As String = Split(stradvopt, "#")
+        Dim blnmultiuser As Boolean
 
         ' A record that splits into a single field leaves every flag False and examnum empty, but
         ' it is still written below. A record with more than one field must have all ten, because
@@ -162,51 +162,51 @@ Module modcon
             examnum = strspl(0)
             ' Field 1 is compared with "yes". Every other flag is compared with "enabled".
             If strspl(1) = "yes" Then
-                cadb = True
+                blnmultiuser = True
             Else
-                cadb = False
+                blnmultiuser = False
             End If
             ' Fields 2 and 3 are inverted: "enabled" stores False in cruserac and edituserac.
             ' Fields 4 to 9 store True for "enabled".
             If strspl(2) = "enabled" Then
-                discu = False
+                blncruserac = False
             Else
-                discu = True
+                blncruserac = True
             End If
             If strspl(3) = "enabled" Then
-                disedit = False
+                blnedituserac = False
             Else
-                disedit = True
+                blnedituserac = True
             End If
             If strspl(4) = "enabled" Then
-                disdisplres = True
+                blndisalmode = True
             Else
-                disdisplres = False
+                blndisalmode = False
             End If
             If strspl(5) = "enabled" Then
-                enafexsetup = True
+                blnenafinalexam = True
             Else
-                enafexsetup = False
+                blnenafinalexam = False
             End If
             If strspl(6) = "enabled" Then
-                disemailres = True
+                blndisaexamconf = True
             Else
-                disemailres = False
+                blndisaexamconf = False
             End If
             If strspl(7) = "enabled" Then
-                disdislogin = True
+                blndisaexamresview = True
             Else
-                disdislogin = False
+                blndisaexamresview = False
             End If
             If strspl(8) = "enabled" Then
-                discreview = True
+                blnemailrep = True
             Else
-                discreview = False
+                blnemailrep = False
             End If
             If strspl(9) = "enabled" Then
-                disdisbr = True
+                blndisaexamreview = True
             Else
-                disdisbr = False
+                blndisaexamreview = False
             End If
         End If
         ' The options table keeps a single row. Each call deletes it before inserting, so with
@@ -217,7 +217,7 @@ Module modcon
         ' The Boolean values are written into the SQL text as True or False literals. Only examnum
         ' goes in as a parameter.
         cmd = New  _
-        System.Data.OleDb.OleDbCommand("insert into advanceopt_det(examnum,multiuser,cruserac,edituserac,disalmode,enafinalexam,disaexamconf,disaexamresview,emailrep,disaexamreview) values (?," & cadb & "," & discu & "," & disedit & "," & disdisplres & "," & enafexsetup & "," & disemailres & "," & disdislogin & "," & discreview & "," & disdisbr & ")", con)
+        System.Data.OleDb.OleDbCommand("insert into advanceopt_det(examnum,multiuser,cruserac,edituserac,disalmode,enafinalexam,disaexamconf,disaexamresview,emailrep,disaexamreview) values (?," & blnmultiuser & "," & blncruserac & "," & blnedituserac & "," & blndisalmode & "," & blnenafinalexam & "," & blndisaexamconf & "," & blndisaexamresview & "," & blnemailrep & "," & blndisaexamreview & ")", con)
         cmd.Parameters.AddWithValue("@examnum", examnum)
         cmd.ExecuteNonQuery()
     End Sub
