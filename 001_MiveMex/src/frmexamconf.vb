@@ -134,18 +134,18 @@ Public Class frmexamconf
     End Sub
 
     Private Sub save_adminconf()
-        Dim chkexam, d, f, j, learnmod, examm As Boolean
+        Dim blnbookmark, blnprevious, blnreview, blnpausetimer, learnmod, examm As Boolean
         learnmod = IIf(chklearnmode.CheckState = CheckState.Checked, True, False)
         examm = IIf(chkexammode.CheckState = CheckState.Checked, True, False)
-        d = IIf(chkprev.CheckState = CheckState.Checked, True, False)
-        f = IIf(chkreview.CheckState = CheckState.Checked, True, False)
-        chkexam = IIf(chkbookmarkallowed.CheckState = CheckState.Checked, True, False)
-        j = IIf(chkpausetimer.CheckState = CheckState.Checked, True, False)
+        blnprevious = IIf(chkprev.CheckState = CheckState.Checked, True, False)
+        blnreview = IIf(chkreview.CheckState = CheckState.Checked, True, False)
+        blnbookmark = IIf(chkbookmarkallowed.CheckState = CheckState.Checked, True, False)
+        blnpausetimer = IIf(chkpausetimer.CheckState = CheckState.Checked, True, False)
         ' Numeric fields go through Val, so an empty box is written as 0 and trailing non-digits
         ' are dropped, e.g. "12a" becomes 12. The flags are written as True/False text. The exam
         ' name is the only parameter, and OLE DB binds "?" by position, so it must stay the only
         ' placeholder. This updates the same row with Index 1 that the form loads from.
-        Dim cmd As New OleDbCommand("UPDATE AdminConfig SET ExamName=?, NofQues=" & Val(txtnoofqusperexam.Text) & ", Passpercentage=" & Val(txtpasspercentage.Text) & ", MaxScore=" & Val(txtmaxscore.Text) & ", MaxTime=" & Val(txtmaxtime.Text) & ",BeginScore=" & Val(txtbegscore.Text) & ", IntScore=" & Val(txtintscore.Text) & ",ExpScore=" & Val(txtexpscore.Text) & ",Exams=" & Val(txtnoofexams.Text) & ",LearnMode=" & learnmod & ", ExamMode=" & examm & ", Previous=" & d & ", Review=" & f & ",BookmarkDef=" & chkexam & ",Pausetimerdef=" & j & " where [Index]=1 ", con)
+        Dim cmd As New OleDbCommand("UPDATE AdminConfig SET ExamName=?, NofQues=" & Val(txtnoofqusperexam.Text) & ", Passpercentage=" & Val(txtpasspercentage.Text) & ", MaxScore=" & Val(txtmaxscore.Text) & ", MaxTime=" & Val(txtmaxtime.Text) & ",BeginScore=" & Val(txtbegscore.Text) & ", IntScore=" & Val(txtintscore.Text) & ",ExpScore=" & Val(txtexpscore.Text) & ",Exams=" & Val(txtnoofexams.Text) & ",LearnMode=" & learnmod & ", ExamMode=" & examm & ", Previous=" & blnprevious & ", Review=" & blnreview & ",BookmarkDef=" & blnbookmark & ",Pausetimerdef=" & blnpausetimer & " where [Index]=1 ", con)
         cmd.Parameters.AddWithValue("?", txtexamname.Text)
         cmd.ExecuteNonQuery()
         MsgBox("Configuration Updated Successfully", MsgBoxStyle.OkOnly, "Update")
@@ -171,7 +171,7 @@ Public Class frmexamconf
         Dim cmd As New OleDbCommand("select ExamsDef,NofQuesDef from AdminDef", con)
         Dim d As OleDbDataReader = cmd.ExecuteReader
         d.Read()
-        Dim totexamsdef As Short = (d(1))
+        Dim intquesperexamdef As Short = (d(1))
         validate_data = True
         If txtexamname.Text = "" Then
             MsgBox("Please enter a exam name", MsgBoxStyle.Information, "Exam Name")
@@ -334,7 +334,7 @@ Public Class frmexamconf
     ''' table. If the size is larger than the table, the field is cleared instead.
     ''' </summary>
     Private Sub validate_noofquesperexam()
-        Dim quesperexam As Short
+        Dim intnoofexams As Short
         Dim totques As Integer = functionto_rettotalques()
         If Val(txtnoofqusperexam.Text) > totques Then
             MsgBox("Number of questions per exam cannot be greater than total question", MsgBoxStyle.Information, "Exam Questions")
@@ -349,8 +349,8 @@ Public Class frmexamconf
             cmd = New OleDbCommand("select ExamsDef,NofQuesDef from AdminDef", con)
             d = cmd.ExecuteReader
             d.Read()
-            Dim totexamsdef As Integer = d(1)
-            Dim quesperexamdef As Short = CShort(txtnoofqusperexam.Text)
+            Dim intquesperexamdef As Integer = d(1)
+            Dim intquesperexam As Short = CShort(txtnoofqusperexam.Text)
             ' If the questions per exam is "0", the division gives Infinity and CShort throws
             ' OverflowException. The empty Catch then leaves txtnoofexams unchanged.
             Try
@@ -358,14 +358,14 @@ Public Class frmexamconf
                 ' exact .5 goes to the even value). So this can round up to more exams than the
                 ' questions allow. For example, 47 questions at 10 per exam gives 4.7, which
                 ' becomes 5.
-                quesperexam = CShort(totquesdb / CShort(txtnoofqusperexam.Text))
+                intnoofexams = CShort(totquesdb / CShort(txtnoofqusperexam.Text))
                 ' This undoes a round-up: 5 exams times 10 questions is 50, which is more than 47,
                 ' so the count drops to 4. If the quotient was rounded down, the product already
                 ' fits and the count is kept.
-                If quesperexam * quesperexamdef > totquesdb Then
-                    quesperexam = quesperexam - 1
+                If intnoofexams * intquesperexam > totquesdb Then
+                    intnoofexams = intnoofexams - 1
                 End If
-                txtnoofexams.Text = quesperexam
+                txtnoofexams.Text = intnoofexams
             Catch ex As Exception
             End Try
             d.Close()
