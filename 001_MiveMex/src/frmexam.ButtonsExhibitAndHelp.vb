@@ -20,7 +20,7 @@ a:      If butnext.Enabled = False Then
             butnext.Enabled = True
         End If
 
-        IntPrevQuestionId = mintCurQuesInd
+        intprevquesind = mintCurQuesInd
         ' Answers and bookmarks are saved only in normal navigation. Nothing is written back while
         ' reviewing or while results are open.
         If gblnrevbutclk = False And gblnResOpen = False Then
@@ -54,7 +54,7 @@ a:      If butnext.Enabled = False Then
             mintrevquessno -= 1
             procto_dispquesandansoption(CShort(dr8.Item(0)))
         Else
-            IntPrevQuestionId = mintCurQuesInd
+            intprevquesind = mintCurQuesInd
             butprev.Enabled = False
             MsgBox("You are at the First Question", MsgBoxStyle.Information, "Exam Questions")
             ' The controls were already removed above, so the retry has to display a question
@@ -397,16 +397,16 @@ a:      If butnext.Enabled = False Then
 
     End Function
     Private Sub butfont10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butfont10.Click
-        ' The size is copied to prevstrsize and to the global gintfontsize. The 12 and 14 buttons
+        ' The size is copied to intrestorefontsize and to the global gintfontsize. The 12 and 14 buttons
         ' below differ only in the value.
-        strsize = 10
-        prevstrsize = strsize
-        gintfontsize = strsize
+        intfontsize = 10
+        intrestorefontsize = intfontsize
+        gintfontsize = intfontsize
 
         ' Every type except TL sizes the question label here. Testlet text is sized only by its
         ' own setter.
         If (strQuestType = "S" Or strQuestType = "M" Or strQuestType = "SIM") Or (strQuestType = "SML" Or strQuestType = "DT2" Or strQuestType = "DT3") Or (strQuestType = "SIM1" Or strQuestType = "DT1") Then
-            lblmcsaques.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblmcsaques.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
         End If
 
         Select Case strQuestType
@@ -424,12 +424,12 @@ a:      If butnext.Enabled = False Then
         End Select
     End Sub
     Private Sub butfont12_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butfont12.Click
-        strsize = 12
-        prevstrsize = strsize
-        gintfontsize = strsize
+        intfontsize = 12
+        intrestorefontsize = intfontsize
+        gintfontsize = intfontsize
 
         If (strQuestType = "S" Or strQuestType = "M" Or strQuestType = "SIM") Or (strQuestType = "SML" Or strQuestType = "DT2" Or strQuestType = "DT3") Or (strQuestType = "SIM1" Or strQuestType = "DT1") Then
-            lblmcsaques.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblmcsaques.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
         End If
 
         Select Case strQuestType
@@ -448,12 +448,12 @@ a:      If butnext.Enabled = False Then
 
     End Sub
     Private Sub butfont14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butfont14.Click
-        strsize = 14
-        prevstrsize = strsize
-        gintfontsize = strsize
+        intfontsize = 14
+        intrestorefontsize = intfontsize
+        gintfontsize = intfontsize
 
         If (strQuestType = "S" Or strQuestType = "M" Or strQuestType = "SIM") Or (strQuestType = "SML" Or strQuestType = "DT2" Or strQuestType = "DT3") Or (strQuestType = "SIM1" Or strQuestType = "DT1") Then
-            lblmcsaques.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblmcsaques.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
         End If
 
         Select Case strQuestType

@@ -114,13 +114,13 @@ Partial Public Class frmexam
         Dim dr As OleDb.OleDbDataReader = com.ExecuteReader
         If dr.HasRows Then
             dr.Read()
-            strsize = dr(0)
+            intfontsize = dr(0)
         End If
-        ' Runs even when user_font has no rows. strsize then keeps its earlier value (0 on first
+        ' Runs even when user_font has no rows. intfontsize then keeps its earlier value (0 on first
         ' load), and that value becomes both the restore size and gintfontsize.
-        prevstrsize = strsize
+        intrestorefontsize = intfontsize
         '--- Assigning to gintfontsize constant for use in testletforms for selecting font size for testlets
-        gintfontsize = strsize
+        gintfontsize = intfontsize
         dr.Close()
 
     End Sub
@@ -182,11 +182,11 @@ Partial Public Class frmexam
     ''' </summary>
     Private Sub setfontin_maximizemode()
         '-----Comperting Default font size is 10 and increased font size in maximize mode is 12.
-        '-----If it's maximize mode strsize value will be 10.And if its restore mode strsize value will be 8.
-        '-----If strsize value id 10 for Maximize 12 
-        If strsize = 10 Then
+        '-----If it's maximize mode intfontsize value will be 10.And if its restore mode intfontsize value will be 8.
+        '-----If intfontsize value id 10 for Maximize 12 
+        If intfontsize = 10 Then
             '-----Current font size is changing in maximize mode.
-            strsize = 12
+            intfontsize = 12
 
             '---- Resizing the controls for enlarged font in maximize mode
             Select Case strQuestType
@@ -244,64 +244,64 @@ Partial Public Class frmexam
     End Sub
 
     ''' <summary>
-    ''' Unlike the maximize step, this applies prevstrsize whatever the stored size is. It also
+    ''' Unlike the maximize step, this applies intrestorefontsize whatever the stored size is. It also
     ''' rewrites fonts that were never enlarged.
     ''' </summary>
     Private Sub setfontin_restoremode()
 
         '-----Current font size is changing in restore mode.
-        strsize = prevstrsize
+        intfontsize = intrestorefontsize
         Select Case strQuestType
 
             Case "S"
 
-                lblmcsaques.Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                lblmcsaques.Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
 
                 For intlop As Integer = 0 To UBound(rdomcsa)
-                    rdomcsa(intlop).Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                    rdomcsa(intlop).Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
                 Next
 
                 For intlop As Integer = 0 To UBound(lblmcsaans)
-                    lblmcsaans(intlop).Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                    lblmcsaans(intlop).Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
                 Next
 
 
             Case "M"
 
-                lblmcsaques.Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                lblmcsaques.Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
 
                 For intlop As Integer = 0 To UBound(chkmcma)
-                    chkmcma(intlop).Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                    chkmcma(intlop).Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
                 Next
 
 
                 For intlop As Integer = 0 To UBound(lblmcsaans)
-                    lblmcsaans(intlop).Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                    lblmcsaans(intlop).Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
                 Next
 
 
             Case "TL"
 
                 'these labels will display when testletques page executes.
-                lbltestletques.Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
-                lbltestletquesdes.Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
-                lbltestsimsubques.Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                lbltestletques.Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
+                lbltestletquesdes.Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
+                lbltestsimsubques.Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
 
                 For intlop As Integer = 0 To UBound(buttestsimques) - 1
-                    buttestsimques(intlop).Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                    buttestsimques(intlop).Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
                 Next
                 If subqtype = "S" Then
                     For intlop As Integer = 0 To UBound(rdotestsim)
-                        rdotestsim(intlop).Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                        rdotestsim(intlop).Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
                     Next
                 ElseIf subqtype = "M" Then
                     For intlop As Integer = 0 To UBound(chktestsim)
-                        chktestsim(intlop).Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                        chktestsim(intlop).Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
                     Next
                 End If
 
             Case "SIM", "SML"
-                lblmcsaques.Font = New Font("Microsoft Sans Serif", prevstrsize, FontStyle.Regular)
+                lblmcsaques.Font = New Font("Microsoft Sans Serif", intrestorefontsize, FontStyle.Regular)
         End Select
 
     End Sub

@@ -31,8 +31,8 @@ Partial Public Class frmexam
         lblmcsaans(intansopt).Size = New Size(39, 13)
 
         rdomcsa(intansopt).Size = New Size(14, 13)
-        rdomcsa(intansopt).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
-        lblmcsaans(intansopt).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+        rdomcsa(intansopt).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
+        lblmcsaans(intansopt).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
         ' The first option goes under the testlet picture when it is shown, otherwise under the
         ' question text. Later options stack 5 pixels below the previous label.
@@ -47,7 +47,7 @@ Partial Public Class frmexam
 
             ' The radio button sits lower beside the larger 12 and 14 point fonts so it lines up
             ' with the label text.
-            If strsize = 12 Or strsize = 14 Then
+            If intfontsize = 12 Or intfontsize = 14 Then
                 rdomcsa(intansopt).Top = lblmcsaans(intansopt).Top + 5
             Else
                 rdomcsa(intansopt).Top = lblmcsaans(intansopt).Top + 2
@@ -59,7 +59,7 @@ Partial Public Class frmexam
 
             rdomcsa(intansopt).Left = rdomcsa(intansopt - 1).Left
             lblmcsaans(intansopt).Top = lblmcsaans(intansopt - 1).Top + lblmcsaans(intansopt - 1).Height + 5
-            If strsize = 12 Or strsize = 14 Then
+            If intfontsize = 12 Or intfontsize = 14 Then
                 rdomcsa(intansopt).Top = lblmcsaans(intansopt).Top + 5
             Else
                 rdomcsa(intansopt).Top = lblmcsaans(intansopt).Top + 2
@@ -129,7 +129,7 @@ Partial Public Class frmexam
         ' AutoSize is set next and resizes the label to its text, so this size does not last.
         lblmcsaques.Size = New System.Drawing.Size(numques, numques)
         lblmcsaques.AutoSize = True
-        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
         lblmcsaques.Text = ""
         lblmcsaques.Text = rslt(1)
@@ -267,7 +267,7 @@ Retry:
             lbldragtype2qus(intctl).Visible = False
             lbldragtype2qus(intctl).BorderStyle = BorderStyle.FixedSingle
             lbldragtype2qus(intctl).AutoSize = True
-            lbldragtype2qus(intctl).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lbldragtype2qus(intctl).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             lbldragtype2qus(intctl).BackColor = Color.LightGray
 
             panelques.Controls.Add(lbldragtype2qus(intctl))
@@ -291,7 +291,7 @@ Retry:
             lbldragtype2ans(intctl).Visible = False
             lbldragtype2ans(intctl).BorderStyle = BorderStyle.FixedSingle
             lbldragtype2ans(intctl).AutoSize = True
-            lbldragtype2ans(intctl).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lbldragtype2ans(intctl).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             lbldragtype2ans(intctl).BackColor = Color.LightGray
             lbldragtype2ans(intctl).AllowDrop = True
 
@@ -409,7 +409,7 @@ Retry:
         lblmcsaques.Location = New System.Drawing.Point(15, 19)
         lblmcsaques.Size = New System.Drawing.Size(numques, numques)
         lblmcsaques.AutoSize = True
-        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
         lblmcsaques.Text = ""
         lblmcsaques.Text = rslt(1)
@@ -466,7 +466,7 @@ Retry:
             lbldragtype2ans(intctl).Visible = False
             lbldragtype2ans(intctl).BorderStyle = BorderStyle.FixedSingle
             lbldragtype2ans(intctl).AutoSize = True
-            lbldragtype2ans(intctl).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lbldragtype2ans(intctl).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             lbldragtype2ans(intctl).BackColor = Color.LightGray
             lbldragtype2ans(intctl).AllowDrop = True
             panelques.Controls.Add(lbldragtype2ans(intctl))

@@ -11,13 +11,13 @@ Partial Public Class frmexam
     Private Sub mnusetdeffont_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnusetdeffont.Click
         ' lstsize is hidden whenever a menu is used.
         lstsize.Visible = False
-        strsize = 12
-        ' prevstrsize is kept equal to the new size, so the default counts as the current size.
-        prevstrsize = strsize
+        intfontsize = 12
+        ' intrestorefontsize is kept equal to the new size, so the default counts as the current size.
+        intrestorefontsize = intfontsize
         ' The question label font is reset only for these types. TL is left to its own routine.
         If strQuestType = "S" Or strQuestType = "M" Or strQuestType = "SIM" Or strQuestType = "SML" Or strQuestType = "DT2" Or strQuestType = "DT3" _
             Or strQuestType = "SIM1" Or strQuestType = "DT1" Then
-            lblmcsaques.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblmcsaques.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
         End If
 
         ' Types not listed here (SIM, SML, SIM1, DT1) get only the question font reset above.
@@ -55,7 +55,7 @@ Partial Public Class frmexam
         For i = 0 To 9
             ' Drag labels live in fixed slots 0 to 9, and only the visible ones are counted.
             If lbldragtype2qus(i).Visible = True Then
-                lbldragtype2qus(i).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                lbldragtype2qus(i).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
                 ' With AutoSize on, each label takes the size of its text at the new font.
                 lbldragtype2qus(i).AutoSize = True
                 queslblcnt += 1
@@ -64,7 +64,7 @@ Partial Public Class frmexam
 
         For i = 0 To 9
             If lbldragtype2ans(i).Visible = True Then
-                lbldragtype2ans(i).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                lbldragtype2ans(i).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
                 lbldragtype2ans(i).AutoSize = True
                 anslblcnt += 1
             End If
@@ -73,7 +73,7 @@ Partial Public Class frmexam
         Call assignwidthandheight_todragtype2ctls()
 
         If gblnrevbutclk = True Then
-            lblcoransrev.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblcoransrev.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             If anslblcnt > queslblcnt Then
                 ' The review heading goes 10 px below the last label of whichever column has more
                 ' visible labels. Indexing by count - 1 assumes the visible labels fill slots 0 up
@@ -85,7 +85,7 @@ Partial Public Class frmexam
             'align correct ansr*************
             For i = 0 To 9
                 If lbldragtype2qusrev(i).Visible = True Then
-                    lbldragtype2qusrev(i).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                    lbldragtype2qusrev(i).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
                     ' Answer review labels below also take the question size (mxquswt, mxqusht),
                     ' so both review columns get rows of the same size and line up row for row.
                     lbldragtype2qusrev(i).Size = New System.Drawing.Size(mxquswt, mxqusht)
@@ -109,7 +109,7 @@ Partial Public Class frmexam
 
                 If lbldragtype2ansrev(i).Visible = True Then
 
-                    lbldragtype2ansrev(i).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                    lbldragtype2ansrev(i).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
                     lbldragtype2ansrev(i).Size = New System.Drawing.Size(mxquswt, mxqusht)
 
                     If i = 0 Then
@@ -134,7 +134,7 @@ Partial Public Class frmexam
                 ' In result mode the review rows are laid out only when
                 ' checkansfor_dragdroptype2ques returns False.
                 If checkansfor_dragdroptype2ques() = False Then
-                    lblcoransrev.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                    lblcoransrev.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
                     If anslblcnt > queslblcnt Then
                         lblcoransrev.Top = lbldragtype2ans(anslblcnt - 1).Top + lbldragtype2ans(anslblcnt - 1).Height + 10
@@ -149,7 +149,7 @@ Partial Public Class frmexam
             ElseIf strQuestType = "DT3" Then
 
                 If checkansfor_dragdroptype3ques() = False Then
-                    lblcoransrev.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                    lblcoransrev.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
                     If anslblcnt > queslblcnt Then
                         lblcoransrev.Top = lbldragtype2ans(anslblcnt - 1).Top + lbldragtype2ans(anslblcnt - 1).Height + 10
@@ -173,7 +173,7 @@ Partial Public Class frmexam
         'align correct ansr*************
         For i = 0 To 9
             If lbldragtype2qusrev(i).Visible = True Then
-                lbldragtype2qusrev(i).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                lbldragtype2qusrev(i).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
                 ' Uses the maxima from the last setfontfor_dragtype2ques run, so that method must
                 ' run first.
                 lbldragtype2qusrev(i).Size = New System.Drawing.Size(mxquswt, mxqusht)
@@ -194,7 +194,7 @@ Partial Public Class frmexam
 
             If lbldragtype2ansrev(i).Visible = True Then
 
-                lbldragtype2ansrev(i).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                lbldragtype2ansrev(i).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
                 lbldragtype2ansrev(i).Size = New System.Drawing.Size(mxquswt, mxqusht)
 
                 If i = 0 Then
@@ -229,7 +229,7 @@ Partial Public Class frmexam
                         ' The radio button sits 5 px below its label's top at sizes 12 and 14 and
                         ' 2 px below at any other size. Example: a label at Top 150 at size 12
                         ' puts the radio at 155.
-                        If strsize = 12 Or strsize = 14 Then
+                        If intfontsize = 12 Or intfontsize = 14 Then
                             rdomcsa(i).Top = lblmcsaans(i).Top + 5
                         Else
                             rdomcsa(i).Top = lblmcsaans(i).Top + 2
@@ -239,7 +239,7 @@ Partial Public Class frmexam
                         ' px apart.
                         lblmcsaans(i).Top = lblmcsaans(i - 1).Top + lblmcsaans(i - 1).Height + 5
 
-                        If strsize = 12 Or strsize = 14 Then
+                        If intfontsize = 12 Or intfontsize = 14 Then
                             rdomcsa(i).Top = lblmcsaans(i).Top + 5
                         Else
                             rdomcsa(i).Top = lblmcsaans(i).Top + 2
@@ -257,7 +257,7 @@ Partial Public Class frmexam
                     If i = 0 Then
                         lblmcsaans(i).Top = lblmcsaques.Top + lblmcsaques.Height + 10
 
-                        If strsize = 12 Or strsize = 14 Then
+                        If intfontsize = 12 Or intfontsize = 14 Then
                             chkmcma(i).Top = lblmcsaans(i).Top + 5
                         Else
                             chkmcma(i).Top = lblmcsaans(i).Top + 2
@@ -265,7 +265,7 @@ Partial Public Class frmexam
                     Else
                         lblmcsaans(i).Top = lblmcsaans(i - 1).Top + lblmcsaans(i - 1).Height + 5
 
-                        If strsize = 12 Or strsize = 14 Then
+                        If intfontsize = 12 Or intfontsize = 14 Then
                             chkmcma(i).Top = lblmcsaans(i).Top + 5
                         Else
                             chkmcma(i).Top = lblmcsaans(i).Top + 2

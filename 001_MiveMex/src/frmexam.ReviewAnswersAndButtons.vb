@@ -155,7 +155,7 @@ Partial Public Class frmexam
             lblcoransrev.Visible = True
             lblcoransrev.AutoSize = True
             lblcoransrev.MaximumSize = New Size((panelques.Width - 50), 0)
-            lblcoransrev.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblcoransrev.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             panelques.Controls.Add(lblcoransrev)
             lblcoransrev.Text = "The correct answer for this particular question is displayed on the left"
             lblcoransrev.Left = lbldragtype2qus(intqucnt - 1).Left
@@ -196,7 +196,7 @@ Partial Public Class frmexam
             lblcoransrev.Visible = True
             lblcoransrev.AutoSize = True
             lblcoransrev.MaximumSize = New Size((panelques.Width - 50), 0)
-            lblcoransrev.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblcoransrev.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             panelques.Controls.Add(lblcoransrev)
             lblcoransrev.Text = "The correct answer for this particular question is displayed on the left"
             lblcoransrev.Left = lbldragtype2qus(intqucnt - 1).Left
@@ -232,7 +232,7 @@ Partial Public Class frmexam
             lblcoransrev.Visible = True
             lblcoransrev.AutoSize = True
             lblcoransrev.MaximumSize = New Size((panelques.Width - 50), 0)
-            lblcoransrev.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblcoransrev.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             panelques.Controls.Add(lblcoransrev)
             lblcoransrev.Text = "The correct answer for this particular question is displayed on the left"
             lblcoransrev.Left = lbldragtype2qus(intqucnt - 1).Left
@@ -268,7 +268,7 @@ Partial Public Class frmexam
             lblcoransrev.Visible = True
             lblcoransrev.AutoSize = True
             lblcoransrev.MaximumSize = New Size((panelques.Width - 50), 0)
-            lblcoransrev.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblcoransrev.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             panelques.Controls.Add(lblcoransrev)
             lblcoransrev.Text = "The correct answer for this particular question is displayed on the left"
             lblcoransrev.Left = lbldragtype2qus(intqucnt - 1).Left
@@ -302,7 +302,7 @@ Partial Public Class frmexam
             lbldragtype2qusrev(intcount).Visible = False
             lbldragtype2qusrev(intcount).Size = New System.Drawing.Size(mxquswt, mxqusht)
             lbldragtype2qusrev(intcount).BorderStyle = BorderStyle.FixedSingle
-            lbldragtype2qusrev(intcount).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lbldragtype2qusrev(intcount).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
             ' Labels stack 10 pixels apart. Example: heading Top 200 and Height 20 put label 0 at
             ' 230, and with mxqusht 30 label 1 sits at 270.
@@ -350,7 +350,7 @@ Partial Public Class frmexam
             lbldragtype2qusrev(intcount).Visible = False
             lbldragtype2qusrev(intcount).Size = New System.Drawing.Size(mxquswt, mxqusht)
             lbldragtype2qusrev(intcount).BorderStyle = BorderStyle.FixedSingle
-            lbldragtype2qusrev(intcount).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lbldragtype2qusrev(intcount).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
             If intcount = 0 Then
                 lbldragtype2qusrev(intcount).Left = lblcoransrev.Left
@@ -394,7 +394,7 @@ Partial Public Class frmexam
             lbldragtype2ansrev(intcount).Visible = False
             lbldragtype2ansrev(intcount).Size = New System.Drawing.Size(mxquswt, mxqusht)
             lbldragtype2ansrev(intcount).BorderStyle = BorderStyle.FixedSingle
-            lbldragtype2ansrev(intcount).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lbldragtype2ansrev(intcount).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             If intcount = 0 Then
                 lbldragtype2ansrev(intcount).Left = lbldragtype2qusrev(0).Left + lbldragtype2qusrev(0).Width + 100
                 lbldragtype2ansrev(intcount).Top = lblcoransrev.Top + lblcoransrev.Height + 10
@@ -435,7 +435,7 @@ Partial Public Class frmexam
             lbldragtype2ansrev(intcount).Visible = False
             lbldragtype2ansrev(intcount).Size = New System.Drawing.Size(mxquswt, mxqusht)
             lbldragtype2ansrev(intcount).BorderStyle = BorderStyle.FixedSingle
-            lbldragtype2ansrev(intcount).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lbldragtype2ansrev(intcount).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
             If intcount = 0 Then
                 lbldragtype2ansrev(intcount).Left = lbldragtype2qusrev(0).Left + lbldragtype2qusrev(0).Width + 100
@@ -545,7 +545,7 @@ Partial Public Class frmexam
             If butprev.Enabled = False And blnprevdisabled = False Then
                 butprev.Enabled = True
             End If
-            IntPrevQuestionId = mintCurQuesInd
+            intprevquesind = mintCurQuesInd
             ' Bookmarks and answers are written only during a live exam, so browsing in review or
             ' results mode leaves the stored answers unchanged.
             If Not gblnrevbutclk And Not gblnResOpen Then
@@ -583,7 +583,7 @@ Partial Public Class frmexam
 
             Else
                 dbr.Close()
-                IntPrevQuestionId = mintCurQuesInd
+                intprevquesind = mintCurQuesInd
                 butnext.Enabled = False
                 MsgBox("You are at the Last Question", MsgBoxStyle.Information, "Exam Questions")
                 ' With no further row, the index steps back by one so the next pass of the loop
@@ -591,7 +591,7 @@ Partial Public Class frmexam
                 ' already removed above. Example: at index 5 with nothing beyond, the index
                 ' becomes 4, "[Index] > 4" returns 5, and mintrevquessno goes down one here and
                 ' back up one there.
-                mintCurQuesInd = IntPrevQuestionId - 1
+                mintCurQuesInd = intprevquesind - 1
                 mintrevquessno = mintrevquessno - 1
             End If
         Loop

@@ -19,7 +19,7 @@ Partial Public Class frmexam
 
             buttestsimques(j).Visible = False
             buttestsimques(j).Enabled = False
-            buttestsimques(j).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+            buttestsimques(j).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
             buttestsimques(j).Size = New Size(40, 27)
             buttestsimques(j).BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
             buttestsimques(j).AutoSize = True
@@ -62,10 +62,10 @@ Partial Public Class frmexam
                 For ind = 0 To nooftestqus - 1
                     If scsubqid = buttestsimques(ind).Text = True Then
                         buttestsimques(ind).BackColor = System.Drawing.Color.PaleGreen
-                        buttestsimques(ind).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+                        buttestsimques(ind).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
                     Else
                         buttestsimques(ind).BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
-                        buttestsimques(ind).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+                        buttestsimques(ind).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
                     End If
                 Next
                 ' Locking and recoloring come after populating, so they apply to the controls of
@@ -296,7 +296,7 @@ Partial Public Class frmexam
             ' so the text wraps, e.g. at 764 - 50 = 714 pixels.
             lblexplnrev.Size = New Size(intexplnlen, intexplnlen)
             lblexplnrev.AutoSize = True
-            lblexplnrev.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+            lblexplnrev.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
             lblexplnrev.Text = ""
             panelques.Controls.Add(lblexplnrev)
             ' For an empty or "NA" explanation the label is still added, but blank.
@@ -397,7 +397,7 @@ Partial Public Class frmexam
         lblmcsaques.Location = New Point(17, 19)
         lblmcsaques.Size = New Size(tmplblstysze, tmplblstysze)
         lblmcsaques.AutoSize = True
-        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
         lblmcsaques.Text = ""
         lblmcsaques.Text = drsa.Item(1)
         panelques.Controls.Add(lblmcsaques)
@@ -437,8 +437,8 @@ Partial Public Class frmexam
         chkmcma(intansopt).AutoSize = True
         lblmcsaans(intansopt).AutoSize = True
         lblmcsaans(intansopt).Size = New Size(39, 13)
-        chkmcma(intansopt).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
-        lblmcsaans(intansopt).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+        chkmcma(intansopt).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
+        lblmcsaans(intansopt).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
         chkmcma(intansopt).BackColor = Color.Snow
         ' The first option goes below the exhibit picture when it is visible, otherwise below the
         ' question text. Later options stack 5 pixels under the previous label.
@@ -452,7 +452,7 @@ Partial Public Class frmexam
             End If
             ' The checkbox sits 5 pixels lower for font sizes 12 and 14 and 2 otherwise, keeping
             ' it level with the label text.
-            If strsize = 12 Or strsize = 14 Then
+            If intfontsize = 12 Or intfontsize = 14 Then
                 chkmcma(intansopt).Top = lblmcsaans(intansopt).Top + 5
             Else
                 chkmcma(intansopt).Top = lblmcsaans(intansopt).Top + 2
@@ -461,7 +461,7 @@ Partial Public Class frmexam
         Else
             chkmcma(intansopt).Left = chkmcma(intansopt - 1).Left
             lblmcsaans(intansopt).Top = lblmcsaans(intansopt - 1).Top + lblmcsaans(intansopt - 1).Height + 5
-            If strsize = 12 Or strsize = 14 Then
+            If intfontsize = 12 Or intfontsize = 14 Then
                 chkmcma(intansopt).Top = lblmcsaans(intansopt).Top + 5
             Else
                 chkmcma(intansopt).Top = lblmcsaans(intansopt).Top + 2

@@ -165,7 +165,7 @@ Partial Public Class frmexam
         lbltestletquesdes.Location = New Point(17, 19)
         lbltestletquesdes.Size = New Size(39, 13)
         lbltestletquesdes.AutoSize = True
-        lbltestletquesdes.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Italic)
+        lbltestletquesdes.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Italic)
         lbltestletquesdes.Text = "This kind of task involves a scenario based testlet. It consists of the description of the scenario and questions based on the scenario. It contains " & nooftestqus & " questions that relate to the scenario below" & vbCrLf & vbCrLf
         strtestletexpln = fetchexplnfromquestbl()
         panelques.Controls.Add(lbltestletquesdes)
@@ -182,7 +182,7 @@ Partial Public Class frmexam
         ' description's height after it was added and measured.
         lbltestletques.Top = lbltestletquesdes.Top + lbltestletquesdes.Height
         lbltestletques.Left = lbltestletquesdes.Left
-        lbltestletques.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+        lbltestletques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
         lbltestletques.Text = strtestletques
         panelques.Controls.Add(lbltestletques)
         lbltestletques.MaximumSize = New Size(panelques.Width - 50, 0)
@@ -277,7 +277,7 @@ Partial Public Class frmexam
         lblmcsaques.Size = New Size(intlen, intlen)
         lblmcsaques.MaximumSize = New Size(panelques.Width - 50, 0)
         lblmcsaques.AutoSize = True
-        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
         lblmcsaques.Text = ""
 
         ' Called while the reader is still open. The label text is read from the same row
@@ -300,7 +300,7 @@ Partial Public Class frmexam
         lblmcsaques.Size = New Size(intlen, intlen)
         lblmcsaques.AutoSize = True
         lblmcsaques.MaximumSize = New Size(panelques.Width - 50, 0)
-        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+        lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
         lblmcsaques.Text = ""
 
         ' The question row takes 99% and the answer row 1%, because simlet sub-questions are
@@ -347,7 +347,7 @@ Partial Public Class frmexam
         lbltestsimsubques.Size = New Size(39, 13)
         lbltestsimsubques.Top = lblselquesnum.Top + lblselquesnum.Height + 25
         lbltestsimsubques.Left = lblselquesnum.Left
-        lbltestsimsubques.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+        lbltestsimsubques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
         lbltestsimsubques.Text = scsubqname
         panelansoption.Controls.Add(lbltestsimsubques)
         lbltestsimsubques.MaximumSize = New Size(panelansoption.Width - 50, 0)
@@ -379,7 +379,7 @@ Partial Public Class frmexam
         lbltestsimsubques.Size = New Size(39, 13)
         lbltestsimsubques.Top = lblselquesnum.Top + lblselquesnum.Height + 25
         lbltestsimsubques.Left = lblselquesnum.Left
-        lbltestsimsubques.Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+        lbltestsimsubques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
         lbltestsimsubques.Text = simsubqname
         ' No MaximumSize is set, so this label does not wrap to the panel width the way the
         ' testlet label does.
@@ -421,7 +421,7 @@ Partial Public Class frmexam
                 rdotestsim(norow).AutoSize = True
                 rdotestsim(norow).BackColor = Color.Snow
                 rdotestsim(norow).Size = New Size(100, 20)
-                rdotestsim(norow).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+                rdotestsim(norow).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
                 rdotestsim(norow).Left = lbltestsimsubques.Left
                 rdotestsim(norow).Text = readersubqans(1)
                 ' Tag keeps AnsId (column 0) so the selected control can be mapped back to its
@@ -480,7 +480,7 @@ Partial Public Class frmexam
                 chktestsim(norow).AutoSize = True
                 chktestsim(norow).BackColor = Color.Snow
                 chktestsim(norow).Size = New Size(87, 20)
-                chktestsim(norow).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+                chktestsim(norow).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
                 chktestsim(norow).Left = lbltestsimsubques.Left
                 chktestsim(norow).Text = readersubqans(1)
                 chktestsim(norow).Tag = readersubqans(0)
@@ -562,7 +562,7 @@ Partial Public Class frmexam
                 rdotestsim(norow).AutoSize = True
                 rdotestsim(norow).BackColor = Color.Snow
                 rdotestsim(norow).Size = New Size(100, 20)
-                rdotestsim(norow).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+                rdotestsim(norow).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
                 rdotestsim(norow).Left = lbltestsimsubques.Left
                 rdotestsim(norow).Text = readersubqans(1)
                 rdotestsim(norow).Tag = readersubqans(0)
@@ -589,7 +589,7 @@ Partial Public Class frmexam
                 chktestsim(norow).AutoSize = True
                 chktestsim(norow).BackColor = Color.Snow
                 chktestsim(norow).Size = New Size(87, 20)
-                chktestsim(norow).Font = New System.Drawing.Font("Microsoft Sans Serif", strsize, System.Drawing.FontStyle.Regular)
+                chktestsim(norow).Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, System.Drawing.FontStyle.Regular)
                 chktestsim(norow).Left = lbltestsimsubques.Left
                 chktestsim(norow).Text = readersubqans(1)
                 chktestsim(norow).Tag = readersubqans(0)

@@ -17,7 +17,7 @@ Partial Public Class frmexam
                         lblmcsaans(intcntr).Top = lblmcsaques.Top + lblmcsaques.Height + 10
                         ' For sizes 12 and 14 the button sits 5 px below its label's top. For
                         ' other sizes it sits 2 px below.
-                        If strsize = 12 Or strsize = 14 Then
+                        If intfontsize = 12 Or intfontsize = 14 Then
                             rdomcsa(intcntr).Top = lblmcsaans(intcntr).Top + 5
                         Else
                             rdomcsa(intcntr).Top = lblmcsaans(intcntr).Top + 2
@@ -26,7 +26,7 @@ Partial Public Class frmexam
                         ' Each option stacks 5 px below the bottom of the previous one, so a label
                         ' that wraps to more lines pushes the rest down.
                         lblmcsaans(intcntr).Top = lblmcsaans(intcntr - 1).Top + lblmcsaans(intcntr - 1).Height + 5
-                        If strsize = 12 Or strsize = 14 Then
+                        If intfontsize = 12 Or intfontsize = 14 Then
                             rdomcsa(intcntr).Top = lblmcsaans(intcntr).Top + 5
                         Else
                             rdomcsa(intcntr).Top = lblmcsaans(intcntr).Top + 2
@@ -38,14 +38,14 @@ Partial Public Class frmexam
                 For intcntr = 0 To intansopt - 1
                     If intcntr = 0 Then
                         lblmcsaans(intcntr).Top = lblmcsaques.Top + lblmcsaques.Height + 10
-                        If strsize = 12 Or strsize = 14 Then
+                        If intfontsize = 12 Or intfontsize = 14 Then
                             chkmcma(intcntr).Top = lblmcsaans(intcntr).Top + 5
                         Else
                             chkmcma(intcntr).Top = lblmcsaans(intcntr).Top + 2
                         End If
                     Else
                         lblmcsaans(intcntr).Top = lblmcsaans(intcntr - 1).Top + lblmcsaans(intcntr - 1).Height + 5
-                        If strsize = 12 Or strsize = 14 Then
+                        If intfontsize = 12 Or intfontsize = 14 Then
                             chkmcma(intcntr).Top = lblmcsaans(intcntr).Top + 5
                         Else
                             chkmcma(intcntr).Top = lblmcsaans(intcntr).Top + 2
@@ -484,16 +484,16 @@ Partial Public Class frmexam
         If lstsize.SelectedItem = "Select the Font size" Then
             Exit Sub
         End If
-        strsize = lstsize.SelectedItem
+        intfontsize = lstsize.SelectedItem
         ' The size is kept in three places: the working size, the previous size and the global
         ' gintfontsize.
-        prevstrsize = strsize
-        gintfontsize = strsize
+        intrestorefontsize = intfontsize
+        gintfontsize = intfontsize
         ' TL questions use their own labels, so the shared question label is not resized for them.
         ' SIM, SML, SIM1 and DT1 get only this label resized.
         If strQuestType = "S" Or strQuestType = "M" Or strQuestType = "SIM" Or strQuestType = "SML" Or strQuestType = "DT2" Or _
            strQuestType = "DT3" Or strQuestType = "SIM1" Or strQuestType = "DT1" Then
-            lblmcsaques.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            lblmcsaques.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
         End If
         Select Case strQuestType
             Case "S"
@@ -512,8 +512,8 @@ Partial Public Class frmexam
         Dim intcntr As Integer
         ' lblmcsaans must have at least as many elements as rdomcsa.
         For intcntr = 0 To UBound(rdomcsa)
-            rdomcsa(intcntr).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
-            lblmcsaans(intcntr).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            rdomcsa(intcntr).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
+            lblmcsaans(intcntr).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             If intcntr = 0 Then
                 ' A visible picture sits between question and answers, so the first answer goes
                 ' below the picture.
@@ -542,8 +542,8 @@ Partial Public Class frmexam
     Private Sub setfontsizeformultipletypeques()
         Dim intcntr As Integer
         For intcntr = 0 To UBound(chkmcma)
-            chkmcma(intcntr).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
-            lblmcsaans(intcntr).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            chkmcma(intcntr).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
+            lblmcsaans(intcntr).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
             If intcntr = 0 Then
                 If (pictestletques.Visible) Then
                     lblmcsaans(intcntr).Top = pictestletques.Top + pictestletques.Height + 10
@@ -564,13 +564,13 @@ Partial Public Class frmexam
     End Sub
     Private Sub setfontfortestlettypeques()
         Dim intcntr As Integer
-        lbltestletques.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
-        lbltestletquesdes.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
-        lbltestsimsubques.Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+        lbltestletques.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
+        lbltestletquesdes.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
+        lbltestsimsubques.Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
         lbltestletques.Top = lbltestletquesdes.Top + lbltestletquesdes.Height
         pictestletques.Top = lbltestletques.Top + lbltestletques.Height + 10
         For intcntr = 0 To UBound(buttestsimques) - 1
-            buttestsimques(intcntr).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+            buttestsimques(intcntr).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
         Next
         ' A height of 0 leaves the height unbounded. Only the width is capped, 50 px narrower than
         ' the panel.
@@ -578,7 +578,7 @@ Partial Public Class frmexam
         lbltestsimsubques.Top = lblselquesnum.Top + lblselquesnum.Height + 25
         If subqtype = "S" Then
             For intcntr = 0 To UBound(rdotestsim)
-                rdotestsim(intcntr).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                rdotestsim(intcntr).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
                 If intcntr = 0 Then
                     ' Options stack 15 px apart below the sub-question label, so their positions
                     ' follow its height at the new font.
@@ -589,7 +589,7 @@ Partial Public Class frmexam
             Next
         ElseIf subqtype = "M" Then
             For intcntr = 0 To UBound(chktestsim)
-                chktestsim(intcntr).Font = New Font("Microsoft Sans Serif", strsize, FontStyle.Regular)
+                chktestsim(intcntr).Font = New Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
                 If intcntr = 0 Then
                     chktestsim(intcntr).Top = lbltestsimsubques.Top + lbltestsimsubques.Height + 15
                 Else

@@ -86,7 +86,7 @@ Partial Public Class frmexam
     ''' current position.
     ''' </summary>
     Public mintCurQuesInd As Short
-    Private IntPrevQuestionId As Short
+    Private intprevquesind As Short
     Private strQuestType As String
     Private intansopt As Integer
     Private mblnExhClk As Boolean
@@ -97,8 +97,8 @@ Partial Public Class frmexam
     Private mintExamHrs As Short
     Private mintExamMins As Short
     Private mintExamSec As Short
-    Private strsize As Integer
-    Private prevstrsize As Integer
+    Private intfontsize As Integer
+    Private intrestorefontsize As Integer
     Private blnprevdisabled As Boolean
     Private nooftestqus As Integer
     Private scsubqid As Integer
