@@ -405,10 +405,10 @@ Partial Public Class frmexam
 
     Private Sub procto_dispquesandansoption(ByVal shqid As Short)
 
-        Dim strquestxt As String
+        Dim strcurqtype As String
         Dim strquesexpln As String
 
-        strquestxt = ""
+        strcurqtype = ""
         strquesexpln = ""
         intansopt = 0
 
@@ -428,7 +428,7 @@ Partial Public Class frmexam
         ' Kept in a field because the font methods choose which controls to resize by this type.
         strQuestType = dr(3)
 
-        strquestxt = strQuestType
+        strcurqtype = strQuestType
 
         ' ExhibitPath and Expln are assigned straight to strings, so both columns must hold a
         ' value for this question; a Null raises an error here.
@@ -439,7 +439,7 @@ Partial Public Class frmexam
 
         ' A type not listed here loads no answer controls, but the counter and the result/review
         ' display below still run.
-        Select Case strquestxt
+        Select Case strcurqtype
 
 
             Case "S"
@@ -521,7 +521,7 @@ Partial Public Class frmexam
 
             procto_dispstatus()
 
-            Select Case strquestxt
+            Select Case strcurqtype
 
                 Case "S"
 
@@ -555,7 +555,7 @@ Partial Public Class frmexam
 
             procto_dispbutstatus_inrevmode()
 
-            Select Case strquestxt
+            Select Case strcurqtype
 
                 Case "S"
 

@@ -121,13 +121,13 @@ Partial Public Class frmexam
         rslt = cmd.ExecuteReader
         rslt.Read()
         Dim strques As String
-        Dim numques As Int16 = 0
+        Dim intqueslen As Int16 = 0
         strques = rslt(1)
-        numques = Len(strques)
+        intqueslen = Len(strques)
         lblmcsaques = New System.Windows.Forms.Label
         lblmcsaques.Location = New System.Drawing.Point(15, 19)
         ' AutoSize is set next and resizes the label to its text, so this size does not last.
-        lblmcsaques.Size = New System.Drawing.Size(numques, numques)
+        lblmcsaques.Size = New System.Drawing.Size(intqueslen, intqueslen)
         lblmcsaques.AutoSize = True
         lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 
@@ -344,17 +344,17 @@ Retry:
         While rsansconfig.Read()
             '------ this is to avoid the disp of ans for the option which are not visible--
             cmdansconfig = New OleDbCommand("select Question from DragNDrop where QID=" & gintqid & "and AnsSrNo= " & rsansconfig(2), con)
-            Dim Alttertext As OleDbDataReader = cmdansconfig.ExecuteReader
-            If Alttertext.HasRows = True Then
-                Alttertext.Read()
+            Dim drdraggedques As OleDbDataReader = cmdansconfig.ExecuteReader
+            If drdraggedques.HasRows = True Then
+                drdraggedques.Read()
                 ' Answer labels are addressed by AnsSrNo - 1, so this relies on
                 ' create_ctlfordragtype2ansoption filling them in AnsSrno order from index 0.
-                lbldragtype2ans(rsansconfig(0) - 1).Text = Alttertext("Question")
+                lbldragtype2ans(rsansconfig(0) - 1).Text = drdraggedques("Question")
                 lbldragtype2ans(rsansconfig(0) - 1).Tag = rsansconfig(2)
                 lbldragtype2ans(rsansconfig(0) - 1).BackColor = Color.AliceBlue
                 ToolTip1.SetToolTip(lbldragtype2ans(rsansconfig(0) - 1), "Please click to view the original content")
             End If
-            Alttertext.Close()
+            drdraggedques.Close()
         End While
         rsansconfig.Close()
 
@@ -372,9 +372,9 @@ Retry:
         While rsansconfig.Read()
             '------ this is to avoid the disp of ans for the option which are not visible--
             cmdansconfig = New OleDbCommand("select Question from DragNDrop where QID=" & gintqid & "and AnsSrNo= " & rsansconfig(2), con)
-            Dim Alttertext As OleDbDataReader = cmdansconfig.ExecuteReader
-            If Alttertext.HasRows = True Then
-                Alttertext.Read()
+            Dim drdraggedques As OleDbDataReader = cmdansconfig.ExecuteReader
+            If drdraggedques.HasRows = True Then
+                drdraggedques.Read()
                 ' A match is right only when the question placed on a slot has the slot's own
                 ' AnsSrNo. Slots with nothing placed find no row and are marked red below.
                 If rsansconfig(0) = rsansconfig(2) Then
@@ -386,7 +386,7 @@ Retry:
                 '-----if user has not selected any ans----
                 lbldragtype2ans(rsansconfig(0) - 1).BackColor = Color.FromArgb(255, 106, 106)
             End If
-            Alttertext.Close()
+            drdraggedques.Close()
         End While
         rsansconfig.Close()
     End Sub
@@ -402,12 +402,12 @@ Retry:
         rslt = cmd.ExecuteReader
         rslt.Read()
         Dim strques As String
-        Dim numques As Int16 = 0
+        Dim intqueslen As Int16 = 0
         strques = rslt(1)
-        numques = Len(strques)
+        intqueslen = Len(strques)
         lblmcsaques = New System.Windows.Forms.Label
         lblmcsaques.Location = New System.Drawing.Point(15, 19)
-        lblmcsaques.Size = New System.Drawing.Size(numques, numques)
+        lblmcsaques.Size = New System.Drawing.Size(intqueslen, intqueslen)
         lblmcsaques.AutoSize = True
         lblmcsaques.Font = New System.Drawing.Font("Microsoft Sans Serif", intfontsize, FontStyle.Regular)
 

@@ -421,7 +421,7 @@ Partial Public Class frmexam
             ' The usage report is sent only when a network is available. Any exception from the
             ' request is swallowed so Application.Exit always runs.
             If NetworkInterface.GetIsNetworkAvailable Then
-                Dim smtpmail As System.IO.Stream = Nothing
+                Dim webstream As System.IO.Stream = Nothing
                 Dim Url1 As Uri = New Uri("http://www.productregistration.example/myphp.php")
                 Dim request1 As HttpWebRequest = WebRequest.Create(Url1)
 
@@ -429,33 +429,32 @@ Partial Public Class frmexam
                 Dim postData As String
                 Dim contentData As Byte()
                 Dim hostname As String
-                Dim ip As String
+                Dim strfullhostname As String
                 Dim host As System.Net.IPHostEntry
 
                 strPidValue = StrPid
                 hostname = System.Net.Dns.GetHostName
                 host = System.Net.Dns.GetHostEntry(hostname)
-                ' ip holds the DNS host name, not an address.
-                ip = host.HostName
+                strfullhostname = host.HostName
                 ' The body is form-encoded as productidvalue=<StrPid>&hname=<host name>.
-                postData = "productidvalue=" & strPidValue & "&hname=" & ip
+                postData = "productidvalue=" & strPidValue & "&hname=" & strfullhostname
                 contentData = System.Text.Encoding.UTF8.GetBytes(postData)
                 request1.Method = "POST"
                 request1.ContentType = "application/x-www-form-urlencoded"
 
-                smtpmail = request1.GetRequestStream
-                smtpmail.Write(contentData, 0, contentData.Length)
-                smtpmail.Close()
+                webstream = request1.GetRequestStream
+                webstream.Write(contentData, 0, contentData.Length)
+                webstream.Close()
 
                 ' GetResponse blocks until the server answers or the request times out. A timeout
                 ' raises and is caught, so exit can be delayed but not stopped.
                 Dim response As WebResponse = request1.GetResponse
-                smtpmail = response.GetResponseStream
+                webstream = response.GetResponseStream
 
-                Dim Reader As New StreamReader(smtpmail)
+                Dim Reader As New StreamReader(webstream)
                 Dim urlText As String = Reader.ReadToEnd
                 Reader.Close()
-                smtpmail.Close()
+                webstream.Close()
                 response.Close()
             End If
         Catch ex As Exception

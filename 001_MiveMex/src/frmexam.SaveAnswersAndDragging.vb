@@ -436,19 +436,19 @@ Partial Public Class frmexam
 
 	'------------
 	Private Sub lbldragtype2ans_dragdrop(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs)
-		Dim lblans As Label
+		Dim lbldraggedqus As Label
 		Dim strtext As String
-		Dim lblqus As Label
-		lblans = DirectCast(e.Data.GetData(GetType(System.Windows.Forms.Label)), System.Windows.Forms.Label)
+		Dim lbltargetans As Label
+		lbldraggedqus = DirectCast(e.Data.GetData(GetType(System.Windows.Forms.Label)), System.Windows.Forms.Label)
 		'----
-		strtext = lblans.Text
-		lblqus = DirectCast(sender, Label)
-		lblqus.BorderStyle = BorderStyle.FixedSingle
-		lblqus.Text = strtext
+		strtext = lbldraggedqus.Text
+		lbltargetans = DirectCast(sender, Label)
+		lbltargetans.BorderStyle = BorderStyle.FixedSingle
+		lbltargetans.Text = strtext
 		' The slot takes the dragged label's Tag as well as its text. The DT2 colouring in
 		' dragenter relies on this: a Tag of 0 means the slot is still empty.
-		lblqus.Tag = lblans.Tag
-		lblqus.BackColor = Color.AliceBlue
+		lbltargetans.Tag = lbldraggedqus.Tag
+		lbltargetans.BackColor = Color.AliceBlue
 		If strQuestType = "DT2" Then
 			settooltipfordragtypeanswers()
 		End If

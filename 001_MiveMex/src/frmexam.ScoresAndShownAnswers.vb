@@ -4,9 +4,9 @@ Partial Public Class frmexam
     Private Sub calculate_testletscore()
         Dim cmd, cmd1, cmd2 As OleDb.OleDbCommand
         Dim rs1, rs2, rs3 As OleDb.OleDbDataReader
-        Dim i As Integer = 0
-        Dim j As Integer = 0
-        Dim k As Integer = 0
+        Dim intscore As Integer = 0
+        Dim intcorcnt As Integer = 0
+        Dim intselcnt As Integer = 0
         Dim corrans, ansselnum As Integer
         If subqtype = "S" Then
             ' Single-answer scoring: the score is 1 only when the stored selection of the correct
@@ -18,36 +18,36 @@ Partial Public Class frmexam
                 corrans = rs1.Item(0)
                 ansselnum = rs1.Item(1)
                 If corrans = ansselnum Then
-                    i = 1
+                    intscore = 1
                 Else
-                    i = 0
+                    intscore = 0
                 End If
             End If
-            cmd = New OleDb.OleDbCommand("update Testlet_ScsubQus set score=" & i & " where Qid=" & gintqid & " and SubQid=" & scsubqid, con)
+            cmd = New OleDb.OleDbCommand("update Testlet_ScsubQus set score=" & intscore & " where Qid=" & gintqid & " and SubQid=" & scsubqid, con)
             cmd.ExecuteNonQuery()
             rs1.Close()
         ElseIf subqtype = "M" Then
             ' Start at 1; any failed check below lowers it to 0.
-            i = 1
+            intscore = 1
             cmd = New OleDb.OleDbCommand("select count(*) from Testlet_ScAns where Qid=" & gintqid & " and SubQid=" & scsubqid & " and CorrectAns=Yes", con)
             rs1 = cmd.ExecuteReader
             If rs1.HasRows Then
                 rs1.Read()
-                j = rs1.Item(0)
+                intcorcnt = rs1.Item(0)
             End If
             rs1.Close()
             cmd = New OleDb.OleDbCommand("select count(*) from Testlet_ScAns where Qid=" & gintqid & " and SubQid=" & scsubqid & " and AnsSel<>0", con)
             rs1 = cmd.ExecuteReader
             If rs1.HasRows Then
                 rs1.Read()
-                k = rs1.Item(0)
+                intselcnt = rs1.Item(0)
             End If
             rs1.Close()
             ' Both the number of correct options and the number of selected options must match.
             ' For example, with options 2 and 4 correct, selecting 2, 4 and 5 gives 2 against 3,
             ' so the score is 0.
-            If j <> k Then
-                i = 0
+            If intcorcnt <> intselcnt Then
+                intscore = 0
             Else
                 cmd = New OleDb.OleDbCommand("select AnsId,AnsSel from Testlet_ScAns where Qid=" & gintqid & " and SubQid=" & scsubqid & " and CorrectAns =Yes", con)
                 rs1 = cmd.ExecuteReader
@@ -60,14 +60,14 @@ Partial Public Class frmexam
                     rs2 = cmd.ExecuteReader()
                     rs2.Read()
                     If rs2.Item(0) = 0 Then
-                        i = 0
+                        intscore = 0
                         Exit While
                     End If
                     rs2.Close()
                 End While
             End If
             rs1.Close()
-            cmd = New OleDb.OleDbCommand("update Testlet_ScsubQus set score=" & i & " where Qid=" & gintqid & " and SubQid=" & scsubqid, con)
+            cmd = New OleDb.OleDbCommand("update Testlet_ScsubQus set score=" & intscore & " where Qid=" & gintqid & " and SubQid=" & scsubqid, con)
             cmd.ExecuteNonQuery()
         End If
     End Sub
@@ -105,7 +105,7 @@ Partial Public Class frmexam
     Private Sub calculate_simletscore()
         Dim cmd, cmd1 As OleDb.OleDbCommand
         Dim rs1, rs2, rs3 As OleDb.OleDbDataReader
-        Dim i As Integer = 0
+        Dim intscore As Integer = 0
 
 
         Dim corrans, ansselnum As Integer
@@ -117,12 +117,12 @@ Partial Public Class frmexam
                 corrans = rs1.Item(0)
                 ansselnum = rs1.Item(1)
                 If corrans = ansselnum Then
-                    i = 1
+                    intscore = 1
                 Else
-                    i = 0
+                    intscore = 0
                 End If
             End If
-            cmd = New OleDb.OleDbCommand("update Simlet_SubQus set score=" & i & " where Qid=" & gintqid & " and SubQid=" & simsubqid, con)
+            cmd = New OleDb.OleDbCommand("update Simlet_SubQus set score=" & intscore & " where Qid=" & gintqid & " and SubQid=" & simsubqid, con)
             cmd.ExecuteNonQuery()
             rs1.Close()
         ElseIf simsubqtyp = "M" Then
@@ -131,18 +131,18 @@ Partial Public Class frmexam
             ' the number of correct ones.
             cmd = New OleDb.OleDbCommand("select AnsId,AnsSel from Simlet_Ans where Qid=" & gintqid & " and SubQid=" & simsubqid & " and CorrectAns =Yes", con)
             rs1 = cmd.ExecuteReader
-            i = 1
+            intscore = 1
             While rs1.Read
                 cmd1 = New OleDb.OleDbCommand("select count(*) from Simlet_Ans where Qid=" & gintqid & "and SubQid=" & simsubqid & " and AnsId= " & rs1.Item(0) & " and AnsSel<>0", con)
                 rs2 = cmd1.ExecuteReader()
                 rs2.Read()
                 If rs2.Item(0) = 0 Then
-                    i = 0
+                    intscore = 0
                     Exit While
                 End If
                 rs2.Close()
             End While
-            cmd = New OleDb.OleDbCommand("update Simlet_SubQus set score=" & i & " where Qid=" & gintqid & " and SubQid=" & simsubqid, con)
+            cmd = New OleDb.OleDbCommand("update Simlet_SubQus set score=" & intscore & " where Qid=" & gintqid & " and SubQid=" & simsubqid, con)
             cmd.ExecuteNonQuery()
             rs1.Close()
         End If

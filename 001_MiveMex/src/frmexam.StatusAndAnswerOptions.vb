@@ -44,7 +44,7 @@ Partial Public Class frmexam
         If butshowans.BackColor = System.Drawing.Color.White = True Then
             butshowans.BackColor = System.Drawing.Color.FromKnownColor(KnownColor.Control)
         End If
-        Dim lbl As System.Windows.Forms.Button = CType(sender, System.Windows.Forms.Button)
+        Dim butclicked As System.Windows.Forms.Button = CType(sender, System.Windows.Forms.Button)
         Dim ind As Integer
 
         Select Case strQuestType
@@ -57,7 +57,7 @@ Partial Public Class frmexam
                 cleartestsimansoption_controls()
                 ' The button text is converted implicitly to Integer; text that is not a number
                 ' throws InvalidCastException.
-                scsubqid = lbl.Text
+                scsubqid = butclicked.Text
                 ' nooftestqus must not exceed 5, or the loop reaches the empty slot.
                 For ind = 0 To nooftestqus - 1
                     If scsubqid = buttestsimques(ind).Text = True Then
@@ -121,7 +121,7 @@ Partial Public Class frmexam
     ''' the explanation and notes buttons and fills the id and "N of M" labels.
     ''' </summary>
     Private Sub procto_dispstatus()
-        Dim s_ec_sta As String = "NA"
+        Dim strnotes As String = "NA"
         butexit.Text = "&Close"
         butreview.Enabled = False
         butshowans.Enabled = False
@@ -178,14 +178,14 @@ Partial Public Class frmexam
         Dim com As New System.Data.OleDb.OleDbCommand("select notesfor_ques from User_Notes where Qid=" & CInt(gintqid), con)
         Dim mreader As System.Data.OleDb.OleDbDataReader
         mreader = com.ExecuteReader
-        ' With no User_Notes row s_ec_sta keeps "NA", so the notes button stays disabled. A Null
+        ' With no User_Notes row strnotes keeps "NA", so the notes button stays disabled. A Null
         ' notesfor_ques fails the conversion to String.
         If mreader.HasRows = True Then
             mreader.Read()
-            s_ec_sta = mreader.Item(0)
+            strnotes = mreader.Item(0)
         End If
         Dim oldimg As Image = butnotes.Image
-        If s_ec_sta <> "NA" Then
+        If strnotes <> "NA" Then
             butnotes.Enabled = True
             ' correct.gif must be in the application folder, or Image.FromFile throws
             ' FileNotFoundException.
@@ -423,7 +423,7 @@ Partial Public Class frmexam
     Private Sub create_checkboxctls(ByVal shansind As Short, ByVal shqqid As Short)
         Dim comsa As New System.Data.OleDb.OleDbCommand
         Dim reader, readerquery As System.Data.OleDb.OleDbDataReader
-        Dim reci As String = ""
+        Dim stranstext As String = ""
         comsa = New System.Data.OleDb.OleDbCommand("SELECT Answer,Index FROM Answers WHERE Index = " & CInt(shansind) & " and Qid=" & CInt(shqqid), con)
 
         reader = comsa.ExecuteReader()
@@ -468,9 +468,9 @@ Partial Public Class frmexam
             End If
             lblmcsaans(intansopt).Left = chkmcma(intansopt).Left + 20
         End If
-        reci = reader.Item(0)
-        reci = Trim(reci)
-        lblmcsaans(intansopt).Text = reci
+        stranstext = reader.Item(0)
+        stranstext = Trim(stranstext)
+        lblmcsaans(intansopt).Text = stranstext
         ' Wraps at the panel width minus 80, e.g. 684 for the 764-pixel panel.
         lblmcsaans(intansopt).MaximumSize = New Size(panelques.Width - 80, 0)
         ' Tag keeps Answers.Index, the value that AnsSelected.Answer is matched against.
