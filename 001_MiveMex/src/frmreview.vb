@@ -272,8 +272,8 @@ Public Class frmreview
     Private Sub checkansfor_simulator2typeques(ByVal shqid As Int16)
         Dim tmpcmd As OleDbCommand
         Dim tmpread As OleDbDataReader
-        Dim tmpreverse As String = ""
-        Dim tmpact As String = ""
+        Dim tmpuserans As String = ""
+        Dim tmpresult As String = ""
         tmpcmd = New OleDbCommand("select * from simulator1qus where qid=" & shqid, con)
         tmpread = tmpcmd.ExecuteReader
         If tmpread.HasRows = True Then
@@ -281,11 +281,11 @@ Public Class frmreview
             ' Columns are read by position (6 and 4), so this depends on the column order of
             ' simulator1qus. With no row both stay "", and the question is marked incorrect
             ' because "" is not "yes".
-            tmpreverse = tmpread(6)
-            tmpact = tmpread(4)
+            tmpuserans = tmpread(6)
+            tmpresult = tmpread(4)
         End If
         tmpread.Close()
-        If tmpreverse <> "NA" And tmpact = "yes" Then
+        If tmpuserans <> "NA" And tmpresult = "yes" Then
             tmpcmd = New OleDbCommand("update QuestIds set Incorrect = No where Qid=" & shqid, con)
             tmpcmd.ExecuteNonQuery()
         Else

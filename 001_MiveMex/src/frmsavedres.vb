@@ -70,16 +70,16 @@ Public Class frmsavedres
         dgsavedres.Columns(6).HeaderText = "Result"
 
         ' To change a single column format
-        Dim timeStyle As New DataGridViewCellStyle
-        timeStyle.Format = "d MMM yyyy"
+        Dim exdatestyle As New DataGridViewCellStyle
+        exdatestyle.Format = "d MMM yyyy"
         dgsavedres.Columns("ExDate").HeaderCell.Value = "Date"
-        dgsavedres.Columns("ExDate").DefaultCellStyle = timeStyle
+        dgsavedres.Columns("ExDate").DefaultCellStyle = exdatestyle
 
-        Dim timeStyle1 As New DataGridViewCellStyle
+        Dim extimestyle As New DataGridViewCellStyle
         ' Fields have no leading zeros and use a 12-hour clock, so 14:05:09 shows as 2:5:9.
-        timeStyle1.Format = "h:m:s"
+        extimestyle.Format = "h:m:s"
         dgsavedres.Columns("ExTime").HeaderCell.Value = "Time"
-        dgsavedres.Columns("ExTime").DefaultCellStyle = timeStyle1
+        dgsavedres.Columns("ExTime").DefaultCellStyle = extimestyle
 
         ' Selected cells keep the normal colors, so a selection is not highlighted.
         dgsavedres.DefaultCellStyle.SelectionBackColor = Color.FromKnownColor(KnownColor.Window)
