@@ -696,7 +696,7 @@ Public Class frmmode
 
                     responseStream = wresp.GetResponseStream()
                     respreader = New IO.StreamReader(responseStream)
-                    Dim strcarddet As String = respreader.ReadToEnd
+                    Dim strresponse As String = respreader.ReadToEnd
 
                     respreader.Close()
                     responseStream.Close()
@@ -868,7 +868,7 @@ Public Class frmmode
 
                 responseStream = wresp.GetResponseStream()
                 respreader = New IO.StreamReader(responseStream)
-                Dim strcarddet As String = respreader.ReadToEnd
+                Dim strresponse As String = respreader.ReadToEnd
 
                 respreader.Close()
                 responseStream.Close()

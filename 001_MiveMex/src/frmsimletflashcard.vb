@@ -14,15 +14,15 @@ Public Class frmsimletflashcard
 
         ' OleDb binds ? placeholders by position, not name, so parameters must be added in query
         ' order.
-        Dim domandbcmd As New OleDbCommand("SELECT Expln FROM Questions where QId = ?", con)
-        domandbcmd.Parameters.AddWithValue("?", gintqid)
-        Dim domandbread As OleDbDataReader = domandbcmd.ExecuteReader()
-        domandbread.Read()
+        Dim cmdexpln As New OleDbCommand("SELECT Expln FROM Questions where QId = ?", con)
+        cmdexpln.Parameters.AddWithValue("?", gintqid)
+        Dim drexpln As OleDbDataReader = cmdexpln.ExecuteReader()
+        drexpln.Read()
         ' An explanation stored as "NA" leaves the text box empty.
-        If domandbread(0) <> "NA" Then
-            txtexpln.Text = domandbread(0)
+        If drexpln(0) <> "NA" Then
+            txtexpln.Text = drexpln(0)
         End If
-        domandbread.Close()
+        drexpln.Close()
 
         txtexpln.SelectionStart = 0
 

@@ -10,8 +10,8 @@ Public Class frmmain
         procto_accdatabase()
 
         'linking of object 
-        Dim url As New frmsingleuser
-        url.Show()
+        Dim frmsingleuserobj As New frmsingleuser
+        frmsingleuserobj.Show()
         'hide main form
         Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
     End Sub

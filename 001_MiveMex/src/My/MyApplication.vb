@@ -11,10 +11,10 @@ Namespace My
             Dim sLogFile As String = System.Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\MiveMexs.com\ITESetup\ITELogFile.log"
 
             'Get computer name
-            Dim myIP As String = Dns.GetHostName
+            Dim sLocalHostName As String = Dns.GetHostName
             ' GetHostName gives the local name, and this DNS lookup turns it into the full host
             ' name.
-            Dim IPEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(myIP)
+            Dim IPEntry As System.Net.IPHostEntry = System.Net.Dns.GetHostEntry(sLocalHostName)
             Dim sHostName As String = IPEntry.HostName
 
             'Get computer information
@@ -111,15 +111,15 @@ Namespace My
             postStream.Close()
 
             'Get the response.
-            Dim responces As WebResponse = request.GetResponse()
-            postStream = responces.GetResponseStream()
+            Dim response As WebResponse = request.GetResponse()
+            postStream = response.GetResponseStream()
             reader = New StreamReader(postStream)
             Dim responseFromServer As String = reader.ReadToEnd
 
             ' Clean up the streams.
             reader.Close()
             postStream.Close()
-            responces.Close()
+            response.Close()
 
             Return True
         End Function
