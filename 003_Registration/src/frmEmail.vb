@@ -94,35 +94,35 @@ Public Class frmEmail
 
     'Function to validate if the string is valid email id as per the conventions
     Public Function IsValidEmail(ByVal Email As String) As Boolean
-        Dim CntDots, p As Integer
-        Dim CntAtSymbol, AtSymbolPos As Integer
+        Dim DotAfterAtPos, DotAtPos As Integer
+        Dim FirstAtPos, LastAtPos As Integer
         Dim IsValidEmailNm As Boolean
-        Dim IsAlphaFlag As Integer
-        Dim k1, k2 As Integer
+        Dim DoubleDotPos As Integer
+        Dim SpacePos, AtDotPos As Integer
 
         If IsAlphaNum(Email) = True Then
             IsValidEmailNm = True
 
             'Cehck if Email as empty space
-            k1 = InStr(1, Email, " ", CompareMethod.Text)
+            SpacePos = InStr(1, Email, " ", CompareMethod.Text)
             'Find the repeated occurance of @
-            AtSymbolPos = InStrRev(Email, "@", -1, CompareMethod.Text)
+            LastAtPos = InStrRev(Email, "@", -1, CompareMethod.Text)
 
             'Check for the initial occurance of char @
-            CntAtSymbol = InStr(1, Email, "@", CompareMethod.Text)
+            FirstAtPos = InStr(1, Email, "@", CompareMethod.Text)
 
             'Check if other chars are placed@ after Before invalid char @
-            k2 = InStr(1, Email, "@.", CompareMethod.Text)
+            AtDotPos = InStr(1, Email, "@.", CompareMethod.Text)
 
             'Check if other chars are placed @ after Before invalid char @
-            p = InStr(1, Email, ".@", CompareMethod.Text)
+            DotAtPos = InStr(1, Email, ".@", CompareMethod.Text)
 
-            'Count all the "." from position after "@"
-            CntDots = InStr(CntAtSymbol + 2, Email, ".", CompareMethod.Text)
-            IsAlphaFlag = InStr(CntAtSymbol + 2, Email, "..", CompareMethod.Text)
+            'Find the first "." and any ".." from two characters after the first "@"
+            DotAfterAtPos = InStr(FirstAtPos + 2, Email, ".", CompareMethod.Text)
+            DoubleDotPos = InStr(FirstAtPos + 2, Email, "..", CompareMethod.Text)
 
             'Check for all the validations
-            If k2 > 0 Or p > 0 Or (AtSymbolPos <> CntAtSymbol) Or k1 > 0 Or CntAtSymbol = 0 Or CntDots = 0 Or IsAlphaFlag > 0 Or Strings.Right(Email, 1) = "." Then
+            If AtDotPos > 0 Or DotAtPos > 0 Or (LastAtPos <> FirstAtPos) Or SpacePos > 0 Or FirstAtPos = 0 Or DotAfterAtPos = 0 Or DoubleDotPos > 0 Or Strings.Right(Email, 1) = "." Then
                 IsValidEmailNm = False
             End If
         Else
