@@ -609,11 +609,7 @@ Public Class frmsavedres
         cmd = New OleDbCommand("update DragDropType1 set AnsSel=0", con)
         cmd.ExecuteNonQuery()
 
-        cmd = New OleDbCommand("delete * from accpoint_wireless where userstatus=" & True, con)
-        cmd.ExecuteNonQuery()
-
-        cmd = New OleDbCommand("delete * from accpoint_macfilter where userstatus=" & True, con)
-        cmd.ExecuteNonQuery()
+        delete_wirelesstabledet()
         '==============================================================================
     End Sub
 
