@@ -103,8 +103,7 @@ Public Class frmsendfeedback
                 Using RequestStream As Stream = Request.GetRequestStream()
                     'Post the Request
                     RequestStream.Write(byteData, 0, byteData.Length)
-                    ' The request stream must be closed before GetResponse.
-                    RequestStream.Close()
+                    ' End Using closes the request stream, which must happen before GetResponse.
                 End Using
                 Using response As WebResponse = Request.GetResponse()
                     'Response Stream
@@ -116,7 +115,6 @@ Public Class frmsendfeedback
                         ResponseStream.Close()
                         MsgBox(result)
                     End Using
-                    response.Close()
                 End Using
                 ' The form closes only after a reply is read. On any exception it stays open with
                 ' the typed text kept.
