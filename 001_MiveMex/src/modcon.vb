@@ -239,18 +239,20 @@ Module modcon
             ' The range is inclusive and spans exactly intMaxQuests ids. For example, start 101
             ' and 20 questions gives QID 101 to 120. The sum is Short arithmetic, so it must stay
             ' within 32767.
-            cmd = New System.Data.OleDb.OleDbCommand("SELECT min(QId),max(QID) FROM " & strTblName & " where QID between " & intStartInd & " and " & intStartInd + intMaxQuests - 1, con)
+            cmd = New System.Data.OleDb.OleDbCommand("SELECT min(QId),max(QID),count(QId) FROM " & strTblName & " where QID between " & intStartInd & " and " & intStartInd + intMaxQuests - 1, con)
             drminqid = cmd.ExecuteReader()
             If drminqid.HasRows Then
                 drminqid.Read()
                 ' An empty range gives 0 for both bounds.
                 intMinqId = IIf(IsDBNull(drminqid(0)), 0, drminqid(0))
                 intMaxqID = IIf(IsDBNull(drminqid(1)), 0, drminqid(1))
+                ' Ids missing from the range leave fewer questions than asked for, and only those can be queued.
+                If drminqid(2) < intMaxQuests Then intMaxQuests = drminqid(2)
 
                 drminqid.Close()
             End If
-            ' This loop exits only after intMaxQuests new QuestIds rows have been added, so the
-            ' QID range must hold at least that many questions not already in QuestIds.
+            ' This loop exits only after intMaxQuests new QuestIds rows have been added. The callers
+            ' empty QuestIds first, so the range holds that many questions not already in it.
             Do
                 Randomize()
                 ' With min 101 and max 120 this is Int(20 * Rnd() + 101), which gives 101 to 120.
@@ -456,9 +458,8 @@ Module modcon
                     intRanAIID = Int((intMaxansId - intMinansId + 1) * Rnd() + intMinansId)
 
 
-                    ' A Count query always returns one row, so this HasRows check passes for any
-                    ' drawn index.
-                    cmd = New System.Data.OleDb.OleDbCommand("SELECT Count (*) FROM Answers where [Index] = " & intRanAIID & " and QId = " & intquesid, con)
+                    ' An index that the question's answers lack returns no row and is drawn again.
+                    cmd = New System.Data.OleDb.OleDbCommand("SELECT * FROM Answers where [Index] = " & intRanAIID & " and QId = " & intquesid, con)
 
                     dr_chkans = cmd.ExecuteReader()
                     If dr_chkans.HasRows Then

@@ -25,11 +25,21 @@ Public Class DataStartupTests
 
     <Fact>
     Public Sub FetchQuest_Random_QueuesEachQuestionOfTheSliceOnce()
-        modcon.FetchQuest("Questions", 7, True, True, 1)
+        ' Question 2's answer indexes run 1, 2, 3, 9.
+        Exec("update Answers set [Index]=9 where QId=2 and [Index]=4")
+        Try
+            modcon.FetchQuest("Questions", 7, True, True, 1)
+        Finally
+            Exec("update Answers set [Index]=4 where QId=2 and [Index]=9")
+        End Try
         Dim ids = Column("select QId from QuestIds order by QId")
         Assert.Equal(New List(Of Long) From {1, 2, 3, 4, 5, 6, 7}, ids)
         ' Random answers still queue every answer of a question exactly once.
-        Assert.Equal(Column("select [Index] from Answers where QId=2 order by [Index]"), Column("select AnsId from AnsIds where Qid=2 order by AnsId"))
+        Assert.Equal(New List(Of Long) From {1, 2, 3, 9}, Column("select AnsId from AnsIds where Qid=2 order by AnsId"))
+        ' A slice that holds fewer questions than asked for (13 to 15 holds two) queues those.
+        Exec("delete from QuestIds")
+        Assert.True(Task.Run(Sub() modcon.FetchQuest("Questions", 3, True, False, 13)).Wait(30000))
+        Assert.Equal(New List(Of Long) From {13, 14}, Column("select QId from QuestIds order by QId"))
     End Sub
 
     <Fact>
