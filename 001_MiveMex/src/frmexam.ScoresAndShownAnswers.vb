@@ -126,9 +126,8 @@ Partial Public Class frmexam
             cmd.ExecuteNonQuery()
             rs1.Close()
         ElseIf simsubqtyp = "M" Then
-            ' Multiple-answer simlet scoring only checks that every correct option is selected.
-            ' There is no count comparison, so the number of selected options is not compared with
-            ' the number of correct ones.
+            ' Multiple-answer simlet scoring checks that every correct option is selected and that
+            ' no other option is.
             cmd = New OleDb.OleDbCommand("select AnsId,AnsSel from Simlet_Ans where Qid=" & gintqid & " and SubQid=" & simsubqid & " and CorrectAns =Yes", con)
             rs1 = cmd.ExecuteReader
             intscore = 1
@@ -142,6 +141,13 @@ Partial Public Class frmexam
                 End If
                 rs2.Close()
             End While
+            cmd1 = New OleDb.OleDbCommand("select count(*) from Simlet_Ans where Qid=? and SubQid=? and CorrectAns=No and AnsSel<>0", con)
+            cmd1.Parameters.AddWithValue("?", gintqid)
+            cmd1.Parameters.AddWithValue("?", simsubqid)
+            rs3 = cmd1.ExecuteReader()
+            rs3.Read()
+            If rs3.Item(0) <> 0 Then intscore = 0
+            rs3.Close()
             cmd = New OleDb.OleDbCommand("update Simlet_SubQus set score=" & intscore & " where Qid=" & gintqid & " and SubQid=" & simsubqid, con)
             cmd.ExecuteNonQuery()
             rs1.Close()

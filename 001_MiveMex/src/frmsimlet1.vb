@@ -259,8 +259,8 @@ Public Class frmsimlet1
 
     ''' <summary>
     ''' The rule of frmexam's calculate_simletscore. Single answer: 1 when the first correct option's
-    ''' AnsSel equals its AnsId. Multiple answer: 1 when every correct option is selected; extra
-    ''' selections are not counted against it.
+    ''' AnsSel equals its AnsId. Multiple answer: 1 when every correct option is selected and no
+    ''' other one.
     ''' </summary>
     Private Sub calculate_simletscore()
         Dim cmd As OleDbCommand
@@ -279,6 +279,13 @@ Public Class frmsimlet1
                     Exit While
                 End If
             End While
+            dr.Close()
+            cmd = New OleDbCommand("select count(*) from Simlet_Ans where Qid=? and SubQid=? and CorrectAns=No and AnsSel<>0", con)
+            cmd.Parameters.AddWithValue("?", gintqid)
+            cmd.Parameters.AddWithValue("?", mintsubqid)
+            dr = cmd.ExecuteReader
+            dr.Read()
+            If CInt(dr(0)) <> 0 Then intscore = 0
         Else
             If dr.Read() Then
                 If CInt(dr(0)) = CInt(dr(1)) Then intscore = 1

@@ -166,7 +166,7 @@ Public Class SimulationTests
     End Sub
 
     <Fact>
-    Public Sub Simlet_ScoresAWrongOrMissingOptionZero_NotAnExtraOne_AndReviewShowsTheAnswerAndStoresNothing()
+    Public Sub Simlet_ScoresAWrongMissingOrExtraOptionZero_AndReviewShowsTheAnswerAndStoresNothing()
         modcon.gintqid = 11
         Dim f As frmsimlet1 = MiveMex.My.MyProject.Forms.frmsimlet1
         Modal(f, Sub()
@@ -184,7 +184,7 @@ Public Class SimulationTests
                      Opt(Of CheckBox)(f, 2).Checked = True
                      f.butclose_Click(Nothing, EventArgs.Empty)
                  End Sub)
-        Assert.Equal(New List(Of Long) From {0, 1}, Column("select score from Simlet_SubQus where Qid=11 order by SubQid"))
+        Assert.Equal(New List(Of Long) From {0, 0}, Column("select score from Simlet_SubQus where Qid=11 order by SubQid"))
         modcon.gblnrevbutclk = True
         Modal(f, Sub()
                      Assert.True(Opt(Of RadioButton)(f, 1).Checked)
