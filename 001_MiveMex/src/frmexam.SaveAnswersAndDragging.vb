@@ -366,25 +366,25 @@ Partial Public Class frmexam
 		p = Cursor.Position.Y
 		If panelques.VerticalScroll.Visible = True Then
 			' Every pointer screen Y of 300 or more scrolls the panel down by 2 on each dragover
-			' event. Anything higher on screen jumps the scroll position to 40.
+			' event, up to the bottom. Anything higher on screen jumps the scroll position to 40.
 			If p >= 1000 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 900 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 800 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 700 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 600 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 543 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 500 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 400 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 300 Then
-				panelques.VerticalScroll.Value += 2
+				panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
 			ElseIf p >= 200 Then
 				panelques.VerticalScroll.Value = 40
 			Else

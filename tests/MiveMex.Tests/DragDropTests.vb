@@ -69,6 +69,17 @@ Public Class DragDropTests
             Assert.Equal("Monitors and manages network devices", modcon.lbldragtype2ans(3).Text)
         End Using
         Assert.Equal(New List(Of Long) From {0, 0, 0, 0}, Column("select AnsSel from DragNDrop where Qid=4 order by AnsSrno"))
+        ' In a window small enough to scroll, a drag held low on the screen scrolls down to the bottom.
+        Using f = Sitting(4)
+            f.WindowState = FormWindowState.Normal : f.Size = New Size(800, 420) : Application.DoEvents()
+            Cursor.Position = New Point(10, 1000)
+            Dim e As New DragEventArgs(New DataObject(Question("DNS")), 0, 10, 1000, DragDropEffects.Copy, DragDropEffects.None)
+            Assert.True(f.panelques.VerticalScroll.Visible)
+            For i = 0 To f.panelques.VerticalScroll.Maximum \ 2
+                Run(modcon.lbldragtype2ans(0), "OnDragOver", e)
+            Next
+            Assert.Equal(f.panelques.VerticalScroll.Maximum, f.panelques.VerticalScroll.Value)
+        End Using
     End Sub
 
     <Fact>
