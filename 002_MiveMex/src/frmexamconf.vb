@@ -286,9 +286,8 @@ Public Class frmexamconf
             f = False
             txtexpscore.Text = ""
             txtexpscore.Focus()
-        Else
-            rdr.Close()
         End If
+        rdr.Close()
         Return f
     End Function
 
