@@ -159,6 +159,19 @@ Public Class frmreview
                 proctofnd_attempted_fordragtype3(shqqid)
             Case "SIM1"
                 proctofind_attempted_forwaptypeques(shqqid)
+            Case "SIM2"
+                ' As in grading, the user's answer in column 6 of simulator1qus is "NA" until one is given.
+                tmpcmd = New OleDbCommand("select * from simulator1qus where qid=?", con)
+                tmpcmd.Parameters.AddWithValue("?", shqqid)
+                tmpread = tmpcmd.ExecuteReader
+                datagrdreview.Columns(3).DefaultCellStyle = tmpcellstyle
+                If tmpread.Read() AndAlso tmpread(6) <> "NA" Then
+                    datagrdreview.Rows(m_selectedrow).Cells(3).Value = "Yes"
+                    update_attemptedflag(shqqid)
+                Else
+                    datagrdreview.Rows(m_selectedrow).Cells(3).Value = "No"
+                End If
+                tmpread.Close()
         End Select
     End Sub
     Private Sub proctofnd_attempted_fordragtype2(ByVal shqid As Int16)
