@@ -486,8 +486,8 @@ Module modcon
 
                         End If
                         drmaxansid.Close()
-                        dr_chkans.Close()
                     End If
+                    dr_chkans.Close()
 
                 Loop While intCntA < intMaxAnsInx
 
